@@ -1,0 +1,38 @@
+''' <summary>
+''' Average weighted by time. The first call after Reset only starts the clock. Each later value is
+''' weighted by the milliseconds since the previous call, so 100 then 200, each held 1 s, average
+''' 150.
+''' </summary>
+Public Class CMediaParam
+    Private TMedidaInicio As DateTime
+    Private TMedidaAnt As DateTime
+    Public Sub Reset()
+        ' Media and Maximo keep their old values until the next readings.
+        Me.mValor = Nothing
+    End Sub
+    Private mValor As Double? = Nothing
+    Private mTotal As Double
+    Private mTTotal As Double
+    Private mMaximo As Double
+    Public Media As Double = 0
+    Public Maximo As Double = 0
+    Public Sub SetValue(value As Double)
+        If mValor Is Nothing Then
+            TMedidaInicio = DateTime.Now
+            TMedidaAnt = TMedidaInicio
+            mValor = value
+            mMaximo = value
+            mTotal = 0
+            Exit Sub
+        End If
+        Dim i = DateTime.Now.Subtract(TMedidaAnt).TotalMilliseconds
+        TMedidaAnt = DateTime.Now
+        mTotal += (i) * value
+        Me.Media = mTotal / DateTime.Now.Subtract(TMedidaInicio).TotalMilliseconds
+        ' Maximo changes only when a later value exceeds the first one.
+        If value > mMaximo Then
+            mMaximo = value
+            Me.Maximo = mMaximo
+        End If
+    End Sub
+End Class

@@ -1,0 +1,59 @@
+Partial Class FrmLibre
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents pnlTitulo As System.Windows.Forms.Panel
+    Friend WithEvents pnlComm As System.Windows.Forms.Panel
+    Friend WithEvents btnExit As System.Windows.Forms.Button
+    Friend WithEvents pnlSeparaSup As System.Windows.Forms.Panel
+    Friend WithEvents pnlComandos As System.Windows.Forms.Panel
+    Friend WithEvents pnlMedidas As System.Windows.Forms.Panel
+    Friend WithEvents CtHeartRate As CardClient.CtElement
+    Friend WithEvents CtPar As CardClient.CtElement
+    Friend WithEvents CtPotencia As CardClient.CtElement
+    Friend WithEvents CtCadencia As CardClient.CtElement
+    Friend WithEvents Panel1 As System.Windows.Forms.Panel
+    Friend WithEvents pnlTiempo As System.Windows.Forms.Panel
+    Friend WithEvents TRefresco As System.Windows.Forms.Timer
+    Friend WithEvents btnUsuario As System.Windows.Forms.Button
+    Friend WithEvents btnEtapa As System.Windows.Forms.Button
+    Friend WithEvents lbTiempo As System.Windows.Forms.Label
+    Friend WithEvents lbKCal As System.Windows.Forms.Label
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents CPotencia As CardClient.CtPotencia
+    Friend WithEvents pnlSeparaConsigna As System.Windows.Forms.Panel
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents prgMag As System.Windows.Forms.ProgressBar
+    Friend WithEvents prgPwm As System.Windows.Forms.ProgressBar
+    Friend WithEvents CPar As CardClient.CtPotencia
+    Friend WithEvents CBicicleta As CardClient.CtBicicleta
+    Friend WithEvents btnEsfuerzo As System.Windows.Forms.Button
+    Friend WithEvents btnWorkOut As System.Windows.Forms.Button
+    Friend WithEvents CWorkout As CardClient.CtWorkOut
+    Friend WithEvents CEsfuerzo As CardClient.CtEsfuerzo
+    Friend WithEvents CEtapa As CardClient.CtEtapa
+    Friend WithEvents Dlg As System.Windows.Forms.OpenFileDialog
+    Friend WithEvents TimerEsfuerzo As System.Windows.Forms.Timer
+    Friend WithEvents TimerEtapa As System.Windows.Forms.Timer
+    Friend WithEvents TRefrescoLibre As System.Windows.Forms.Timer
+    Friend WithEvents TimerWorkOut As System.Windows.Forms.Timer
+    Friend WithEvents CWingate As CardClient.CtWingate
+    Friend WithEvents TimerWingate As System.Windows.Forms.Timer
+    Friend WithEvents DlgSalvar As System.Windows.Forms.SaveFileDialog
+    Friend WithEvents lbPwm As System.Windows.Forms.Label
+    Friend WithEvents lbMag As System.Windows.Forms.Label
+    Friend WithEvents pnlBicicleta As System.Windows.Forms.Panel
+    Friend WithEvents lbTitulo As System.Windows.Forms.Label
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents txPendiente As System.Windows.Forms.Label
+    Friend WithEvents btnValorMas As System.Windows.Forms.Button
+    Friend WithEvents btnValorMenos As System.Windows.Forms.Button
+    Friend WithEvents lbDesRueda As System.Windows.Forms.Label
+    Friend WithEvents lbPlatoPinon As System.Windows.Forms.Label
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents lbDistancia As System.Windows.Forms.Label
+    Friend WithEvents CLibre As System.Windows.Forms.Panel
+    Friend WithEvents btnIniciar As System.Windows.Forms.Button
+    Friend WithEvents lbTiempoLap As System.Windows.Forms.Label
+
+End Class
