@@ -1,0 +1,18 @@
+''' <summary>
+''' Workout panel: the phase shown in lbEstado, total and remaining time, the target and step in
+''' force. Its buttons raise Iniciar and Abortar, which FrmLibre handles.
+''' </summary>
+Public Class CtWorkOut
+
+    Public Event Iniciar()
+    Public Event Abortar()
+
+    Private Sub btnIniciar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnIniciar.Click
+        RaiseEvent Iniciar()
+    End Sub
+
+    Private Sub btnAbortar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAbortar.Click
+        RaiseEvent Abortar()
+    End Sub
+
+End Class
