@@ -12,7 +12,7 @@ Partial Public Class FrmLibre
         ' Tiempo is stored in minutes and TGrafLibre in seconds, so the window start is worked out
         ' in seconds and floored back to whole minutes. Example: last row 20.5 min gives T = 1230
         ' s; a 300 s window gives 930 s, and the axis minimum is 15 min.
-        Dim T As Object = TbDatos(TbDatos.Rows.Count - 1).Item("Tiempo") * 60
+        Dim T As Object = TbDatos.Rows(TbDatos.Rows.Count - 1).Item("Tiempo") * 60
         Dim TI As Integer = 0
         ' Only the free mode scrolls. Workout and test tables are built for the whole plan in
         ' advance, so their axis always starts at zero.

@@ -341,7 +341,7 @@ Partial Public Class FrmLibre
 
 #Region "Wingate"
 
-    Private Sub btnWingate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnWingate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnWingate.Click
         If Modo <> "NORMAL" Then Exit Sub
         Dim Fp As New FrmWinGate
         If Fp.ShowDialog <> Windows.Forms.DialogResult.OK Then Exit Sub

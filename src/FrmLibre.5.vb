@@ -38,7 +38,7 @@ Partial Public Class FrmLibre
         '-----------------------------------------------------------------------------------------
         Dim FrmA As FrmArrancando = Nothing
         If TipoPlaca = PLACA_WIFI Then
-            Placa = New CardComm("172.24.1.1", 60000)
+            Placa = New CardComm(IPPlaca, 60000)
             lbSerial.Text = ""
             ' The prgMag scale depends on the board type: 16000 for WiFi, 4096 for W3, 4000 for
             ' classic.
