@@ -137,7 +137,7 @@ Public Class CardCommClassic
     ''' column is at most index 7. Row j+1 must exist, so the torque table needs a row above the
     ''' highest torque used.
     ''' </summary>
-    Private Function calcularMando(ByVal par As Double, ByVal cad As Double) As Double
+    Protected Overridable Function calcularMando(ByVal par As Double, ByVal cad As Double) As Double
         If cad < 50 Then cad = 50
         If cad > 110 Then cad = 110
 

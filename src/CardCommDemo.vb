@@ -32,6 +32,13 @@ Public Class CardCommDemo
 
 
     End Sub
+    ''' <summary>
+    ''' The demo table has one column, one value per tenth of N·m, read as Temporizador reads it.
+    ''' </summary>
+    Protected Overrides Function calcularMando(ByVal par As Double, ByVal cad As Double) As Double
+        If (par > 900 Or par <= 0) Then par = 0
+        Return TblPar.Item(0)(CInt(par))
+    End Function
     Protected Sub Sp_DataReceived(ByVal sender As System.Object, ByVal e As System.IO.Ports.SerialDataReceivedEventArgs) Handles Sp.DataReceived
 
     End Sub
