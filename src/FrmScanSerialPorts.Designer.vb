@@ -60,7 +60,7 @@ Partial Class FrmScanSerialPorts
         Me.btnScanear.TabIndex = 3
         Me.btnScanear.Text = "Scan"
         Me.btnScanear.UseVisualStyleBackColor = True
-        Me.btnScanear.Visible = False
+        Me.btnScanear.Visible = True
         '
         'cmbComs
         '

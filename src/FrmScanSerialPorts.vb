@@ -114,7 +114,7 @@ Public Class FrmScanSerialPorts
             End If
         Next
         If ok Then
-            GuardarCfg(p)
+            GuardarCfg(Nombre)
             Me.DialogResult = Windows.Forms.DialogResult.OK
             Me.Close()
 
