@@ -271,7 +271,7 @@ Partial Public Class FrmLibre
             Case "ACTIVA"
 
 
-                If Status.distancia > ControlEtapaGpx.GetTotalDist Then
+                If Status.distancia * 1000 + OffsetEtapa > ControlEtapaGpx.GetTotalDist Then
                     CongelarResultados()
                     TimerEtapa.Enabled = False
                     ResetModoNormal()
