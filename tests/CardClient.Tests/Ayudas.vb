@@ -131,4 +131,21 @@ Module Ayudas
             p.WaitForExit()
         Next
     End Sub
+
+    ''' <summary>
+    ''' Mono's file dialogs are forms of its own (CommonDialog's DialogForm): the next one gets the
+    ''' file name typed into its name box and its Open/Save button pressed; Nothing cancels it.
+    ''' </summary>
+    Public Sub ResponderArchivo(Dialogo As FileDialog, Nombre As String)
+        Responder(Function(f) f.GetType().Name = "DialogForm",
+                  Sub(f)
+                      Dim Campo = Function(n As String) GetType(FileDialog).GetField(n, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(Dialogo)
+                      If Nombre Is Nothing Then
+                          CType(Campo("cancelButton"), Button).PerformClick()
+                      Else
+                          CType(Campo("fileNameComboBox"), ComboBox).Text = Nombre
+                          CType(Campo("openSaveButton"), Button).PerformClick()
+                      End If
+                  End Sub)
+    End Sub
 End Module
