@@ -12,6 +12,7 @@ Imports Newtonsoft.Json
 Public Class UsuarioTest
     Private Fallo As ExceptionDispatchInfo
     Private ReadOnly Avisos As New List(Of String)
+    Private ReadOnly Abiertos As New Dictionary(Of Form, Date)
     Private WithEvents Avisador As Timer
 
     ''' <summary>
@@ -32,11 +33,22 @@ Public Class UsuarioTest
         Avisador.Dispose()
     End Sub
 
+    ''' <summary>
+    ''' A dialog that no answer expected (an Añadir or a file dialog that a check should have
+    ''' stopped) would hang the test: after 3 s it is closed, and its type is taken down as a message.
+    ''' </summary>
     Private Sub Avisador_Tick(sender As Object, e As EventArgs) Handles Avisador.Tick
-        For Each f In Application.OpenForms.OfType(Of FrmNotificar).ToList()
-            If Not f.Visible OrElse Not f.Modal Then Continue For
-            Avisos.Add(f.lbPregunta.Text)
-            f.btnSi.PerformClick()
+        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+            If Not f.Visible OrElse Not f.Modal OrElse TypeOf f Is FrmUsuario Then Continue For
+            If TypeOf f Is FrmNotificar Then
+                Avisos.Add(CType(f, FrmNotificar).lbPregunta.Text)
+                CType(f, FrmNotificar).btnSi.PerformClick()
+            ElseIf Not Abiertos.ContainsKey(f) Then
+                Abiertos(f) = Now
+            ElseIf Now.Subtract(Abiertos(f)).TotalSeconds > 3 Then
+                Avisos.Add(f.GetType().Name)
+                f.Close()
+            End If
         Next
     End Sub
 
@@ -169,6 +181,7 @@ Public Class UsuarioTest
         Dim carpeta As String = Ayudas.Carpeta(PLACA_W3)
         Dim placa As List(Of Process) = ArrancarPlaca(PLACA_W3, 80, 120, 10)
         Dim frm As FrmLibre = Nothing
+        Dim refresco As Object = My.Computer.Registry.CurrentUser.GetValue("tRefresco")
         Try
             ElegirPuerto(10)
             frm = ArrancarPrincipal(
@@ -221,6 +234,12 @@ Public Class UsuarioTest
             Assert.Equal(77, Driver(Of KUsuario)("Usuario").Peso)
         Finally
             Terminar(frm, placa)
+            ' The other tests keep the refresh period they had.
+            If refresco Is Nothing Then
+                My.Computer.Registry.CurrentUser.DeleteValue("tRefresco", False)
+            Else
+                My.Computer.Registry.CurrentUser.SetValue("tRefresco", refresco)
+            End If
         End Try
     End Sub
 
@@ -242,6 +261,8 @@ Public Class UsuarioTest
                     Assert.Equal("", Aviso(f.btnGuardarUsuario))
                     Assert.Equal("F", Leer(Of CUsuario)(Path.Combine(d, "eva.crdus")).Sexo)
                     f.txNombre.Text = "Otro" : f.txPeso.Text = "99" : f.cmbSexo.SelectedIndex = 0
+                    Assert.Equal("", Aviso(f.btnAplicarUsuario))
+                    Assert.Equal(99.0, Driver(Of KUsuario)("Usuario").Peso)
                     Fichero(Path.Combine(d, "eva.crdus"))
                     Assert.Equal("", Aviso(f.btnCargarUsuario))
                     Assert.Equal({"Eva", "61", "165", "1"}, {f.txNombre.Text, f.txPeso.Text, f.txAltura.Text, f.cmbSexo.SelectedIndex.ToString})
@@ -266,6 +287,7 @@ Public Class UsuarioTest
                     Fichero(Path.Combine(d, "velodromo.crdpi"))
                     Assert.Equal("", Aviso(f.btnGuardarPista))
                     f.txTemperatura.Text = "30" : f.txFactorPid.Text = "12"
+                    Assert.Equal("", Aviso(f.btnAplicarPista))
                     Fichero(Path.Combine(d, "velodromo.crdpi"))
                     Assert.Equal("", Aviso(f.btnCargarPista))
                     Assert.Equal({"20", "8"}, {f.txTemperatura.Text, f.txFactorPid.Text})
@@ -538,8 +560,8 @@ Public Class UsuarioTest
 
     ''' <summary>
     ''' Job 8 on the W3 board: Scan asks the board for its heart-rate sensors and lists them, the
-    ''' dialog shows the heart rate, and the sensor chosen is taken (the stand-in hears only its
-    ''' one strap, channel 0, so the heart rate goes on).
+    ''' dialog shows the heart rate, and the sensor chosen is the one the board listens to (the
+    ''' stand-in has one strap, channel 0; any other channel would give no heart rate).
     ''' </summary>
     <Fact>
     Public Sub SensoresDeCardioDeLaPlacaW3()
