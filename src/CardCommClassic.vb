@@ -563,7 +563,7 @@ Public Class CardCommClassic
     End Sub
     Public Sub DecIncPar() Implements ICardComm.DecIncPar
         If Status.incrementoP > 0 Then
-            Status.incrementoP -= 0.1
+            Status.incrementoP = Math.Round(Status.incrementoP - 0.1, 1)
         End If
     End Sub
 

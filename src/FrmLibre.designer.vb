@@ -105,7 +105,7 @@ Partial Class FrmLibre
         Me.TabLp = New System.Windows.Forms.TabPage()
         Me.Panel2 = New System.Windows.Forms.Panel()
         Me.btnExportarLaps = New System.Windows.Forms.Button()
-        Me.GLaps = New System.Windows.Forms.DataGridView()
+        Me.GLaps = New CardClient.DataGridView()
         Me.TbEtapa = New System.Windows.Forms.TabPage()
         Me.pnlPerfil = New System.Windows.Forms.Panel()
         Me.Panel3 = New System.Windows.Forms.Panel()

@@ -106,6 +106,11 @@ Public Class LibreTest
             p.btnIncrementoMenos.PerformClick()
             p.btnIncrementoMenos.PerformClick()
             Assert.True(Esperar(Function() p.lbIncremento.Text = "4"))
+            ' The step stops at 0: five tenths taken one by one leave none.
+            For k = 1 To 6
+                p.btnIncrementoMenos.PerformClick()
+            Next
+            Assert.True(Esperar(Function() p.lbIncremento.Text = "0"))
         Finally
             Cerrar(frm)
         End Try
@@ -232,6 +237,13 @@ Public Class LibreTest
             Assert.Equal("00:00:03", Laps(1).Cells("TTot").Value)
             Assert.True(CDbl(Laps(0).Cells("Dist").Value) > 0)
             Assert.Equal(120, CInt(Laps(0).Cells("Card").Value))
+            ' The copy leaves out the first column, Num.
+            frm.TabControl1.SelectedTab = frm.TabLp
+            frm.btnExportarLaps.PerformClick()
+            Dim Copia() As String = Clipboard.GetText().Split({Environment.NewLine}, StringSplitOptions.RemoveEmptyEntries)
+            Assert.Equal(3, Copia.Length)
+            Assert.StartsWith("TTot" & vbTab & "TLap" & vbTab & "Dist", Copia(0))
+            Assert.Contains("00:00:03" & vbTab, Copia(1) & Copia(2))
 
             Dim Lineas() As String = File.ReadAllLines(Csv)
             Assert.Equal("Minutes, Torq (N-m),Km/h,Watts,Km,Cadence,Hrate,ID", Lineas(0))
