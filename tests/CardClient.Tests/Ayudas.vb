@@ -131,4 +131,42 @@ Module Ayudas
             p.WaitForExit()
         Next
     End Sub
+
+    ''' <summary>
+    ''' Like Responder, but the answer runs once the answering tick is over, so that the dialogs it
+    ''' opens are answered too (Mono fires no tick of a timer while its handler runs). What it throws
+    ''' closes the dialog and is kept in FalloRespuesta.
+    ''' </summary>
+    Public FalloRespuesta As Exception
+
+    Public Sub ResponderLuego(Of T As Form)(Accion As Action(Of T))
+        FalloRespuesta = Nothing
+        Responder(Of T)(Sub(f) f.BeginInvoke(New MethodInvoker(
+            Sub()
+                Try
+                    Accion(f)
+                Catch ex As Exception
+                    FalloRespuesta = ex
+                    f.Close()
+                End Try
+            End Sub)))
+    End Sub
+
+    ''' <summary>
+    ''' The next file dialog (Mono's own form of SaveFileDialog and OpenFileDialog) gets the path typed
+    ''' in its file name box and its Save or Open button pressed.
+    ''' </summary>
+    Public Sub ResponderArchivo(Ruta As String)
+        Responder(Function(f) f.GetType().Name = "DialogForm",
+                  Sub(f)
+                      Dim cajas As New List(Of Control) From {f}
+                      Dim i As Integer = 0
+                      Do While i < cajas.Count
+                          cajas.AddRange(cajas(i).Controls.Cast(Of Control))
+                          i += 1
+                      Loop
+                      cajas.OfType(Of ComboBox).First(Function(c) c.GetType() Is GetType(ComboBox) AndAlso c.DropDownStyle = ComboBoxStyle.DropDown).Text = Ruta
+                      f.AcceptButton.PerformClick()
+                  End Sub)
+    End Sub
 End Module
