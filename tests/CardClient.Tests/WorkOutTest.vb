@@ -2,6 +2,16 @@ Imports System.IO
 
 Public Class WorkOutTest
     ''' <summary>
+    ''' The demo board at 80 rpm, once the live view has shown it: its first refresh starts the lap
+    ''' clock, which the tests' modes leave alone.
+    ''' </summary>
+    Private Function Arrancado() As FrmLibre
+        Dim frm As FrmLibre = ArrancarDemo(80, 120)
+        Esperar(Function() frm.CtCadencia.Valor = "80", 5)
+        Return frm
+    End Function
+
+    ''' <summary>
     ''' The phases of the editor as "min:seg Tipo Valor", joined by "|".
     ''' </summary>
     Private Function Fases(f As FrmWorkOut) As String
@@ -22,7 +32,7 @@ Public Class WorkOutTest
     ''' </summary>
     <Fact>
     Public Sub WorkoutEditadoGuardadoYCorrido()
-        Dim frm As FrmLibre = ArrancarDemo(80, 120)
+        Dim frm As FrmLibre = Arrancado()
         Try
             Dim plan As String = Path.GetFullPath("plan.crdwo")
             Dim csv As String = Path.GetFullPath("plan.csv")
@@ -75,6 +85,136 @@ Public Class WorkOutTest
             Assert.True(frm.CLibre.Visible)
             Assert.False(frm.CWorkout.Visible)
             Assert.Equal(0, Pendientes())
+        Finally
+            Cerrar(frm)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' The editor's checks: text that is no whole number, a phase of no time, a power of 0 (a slope of
+    ''' 0 or below is fine), the minus buttons stopping at 0, Subir and Bajar only where there is a row
+    ''' to swap with; Cancelar leaves free mode as it was.
+    ''' </summary>
+    <Fact>
+    Public Sub EditorCompruebaLasFases()
+        Dim frm As FrmLibre = Arrancado()
+        Try
+            Dim avisos As New List(Of String)
+            For i = 1 To 3
+                Responder(Of FrmNotificar)(Sub(n)
+                                               avisos.Add(n.lbPregunta.Text)
+                                               n.btnSi.PerformClick()
+                                           End Sub)
+            Next
+            Dim pasos As New List(Of String)
+            ResponderLuego(Of FrmWorkOut)(
+                Sub(f)
+                    Poner(f, 5, f.opPotencia, 100)
+                    f.txValor.Text = "x"
+                    f.btnModificar.PerformClick()
+                    pasos.Add(avisos.Count & " " & Fases(f))
+                    Poner(f, 0, f.opPotencia, 100)
+                    f.btnModificar.PerformClick()
+                    Poner(f, 5, f.opPotencia, 0)
+                    f.btnModificar.PerformClick()
+                    Poner(f, 5, f.opPendiente, 0)
+                    f.btnModificar.PerformClick()
+                    Poner(f, 5, f.opPendiente, -20)
+                    f.btnModificar.PerformClick()
+                    pasos.Add(avisos.Count & " " & Fases(f))
+                    f.txSegundos.Text = "0"
+                    f.txValor.Text = "0"
+                    f.SegundosMenos.PerformClick()
+                    f.SegundosMas.PerformClick()
+                    f.ValorMenos.PerformClick()
+                    pasos.Add(f.txSegundos.Text & " " & f.txValor.Text)
+                    pasos.Add(f.btnSubir.Enabled & " " & f.btnBajar.Enabled)
+                    f.btnNuevo.PerformClick()
+                    pasos.Add(f.btnSubir.Enabled & " " & f.btnBajar.Enabled)
+                    f.btnSubir.PerformClick()
+                    pasos.Add(f.btnSubir.Enabled & " " & f.btnBajar.Enabled & " " & Fases(f))
+                    f.btnBajar.PerformClick()
+                    pasos.Add(Fases(f))
+                    f.btnCancelar.PerformClick()
+                End Sub)
+            frm.btnWorkOut.PerformClick()
+            Assert.Null(FalloRespuesta)
+            Assert.Equal({"Error en los datos", "Tiempo incorrecto", "Valor incorrecto"}, avisos)
+            Assert.Equal({"1 0:0 Potencia 0",
+                          "3 0:5 Pendiente -20",
+                          "1 0",
+                          "False False",
+                          "True False",
+                          "False True 0:0 Potencia 0|0:5 Pendiente -20",
+                          "0:5 Pendiente -20|0:0 Potencia 0"}, pasos)
+            Assert.True(frm.CLibre.Visible)
+            Assert.False(frm.CWorkout.Visible)
+            Assert.Equal(0, Pendientes())
+        Finally
+            Cerrar(frm)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' A one-phase workout (30 s at 200 W): Abortar before the start goes back to free mode; once
+    ''' started Abortar is off and no other test opens; Finalizar answered No goes on, answered Yes
+    ''' releases the brake and saves the CSV; Volver a Libre goes back to free mode.
+    ''' </summary>
+    <Fact>
+    Public Sub AbortarYFinalizar()
+        Dim frm As FrmLibre = Arrancado()
+        Try
+            Dim placa As CStatus = General.Placa.GetStatus
+            Dim csv As String = Path.GetFullPath("fin.csv")
+            frm.CPotencia.btnConsignaMas.PerformClick()
+            Assert.Equal(30, placa.consignaW)
+            For i = 1 To 2
+                ResponderLuego(Of FrmWorkOut)(
+                    Sub(f)
+                        Poner(f, 30, f.opPotencia, 200)
+                        f.btnModificar.PerformClick()
+                        f.btnAceptar.PerformClick()
+                    End Sub)
+                frm.btnWorkOut.PerformClick()
+                Assert.Null(FalloRespuesta)
+                Assert.True(frm.CWorkout.Visible And frm.CWorkout.btnAbortar.Enabled)
+                If i = 1 Then
+                    frm.CWorkout.btnAbortar.PerformClick()
+                    Assert.True(frm.CLibre.Visible And Not frm.CWorkout.Visible)
+                    Assert.Equal(25, placa.consignaW)
+                End If
+            Next
+
+            frm.CWorkout.btnIniciar.PerformClick()
+            Assert.Equal(200, placa.consignaW)
+            Assert.False(frm.CWorkout.btnAbortar.Enabled)
+            Dim abiertos As Integer = 0
+            Responder(Function(f) TypeOf f Is FrmWorkOut Or TypeOf f Is FrmPruebaEsfuerzo, Sub(f)
+                                                                                              abiertos += 1
+                                                                                              f.Close()
+                                                                                          End Sub)
+            frm.btnWorkOut.PerformClick()
+            frm.btnEsfuerzo.PerformClick()
+            Assert.Equal(0, abiertos)
+            Assert.True(Esperar(Function() frm.CWorkout.lbWOReal.Text = "200 W", 3))
+
+            Responder(Of FrmSiNo)(Sub(f) f.btnNo.PerformClick())
+            frm.CWorkout.btnIniciar.PerformClick()
+            Assert.True(frm.TimerWorkOut.Enabled)
+            Assert.Equal("Finalizar", frm.CWorkout.btnIniciar.Text)
+            Responder(Of FrmSiNo)(Sub(f) f.btnSi.PerformClick())
+            ResponderArchivo(csv)
+            frm.CWorkout.btnIniciar.PerformClick()
+            Assert.False(frm.TimerWorkOut.Enabled)
+            Assert.Equal(0, placa.consignaW)
+            Assert.True(File.Exists(csv))
+            Assert.Equal("Volver a Libre", frm.CWorkout.btnIniciar.Text)
+
+            frm.CWorkout.btnIniciar.PerformClick()
+            Assert.True(frm.CLibre.Visible)
+            Assert.Equal(25, placa.consignaW)
+            ' Left: the answer for the dialogs that must not open.
+            Assert.Equal(1, Pendientes())
         Finally
             Cerrar(frm)
         End Try
