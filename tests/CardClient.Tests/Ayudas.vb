@@ -126,25 +126,45 @@ Module Ayudas
     End Function
 
     Public Sub Parar(Procesos As List(Of Process))
-        For Each p In Procesos
-            If Not p.HasExited Then p.Kill()
+        ' Stopped as kill does, stand-in first, so that socat takes its links away.
+        For Each p In Enumerable.Reverse(Procesos)
+            If Not p.HasExited Then Process.Start("kill", p.Id.ToString()).WaitForExit()
             p.WaitForExit()
         Next
     End Sub
 
     ''' <summary>
-    ''' Mono's file dialogs are forms of its own (CommonDialog's DialogForm): the next one gets the
-    ''' file name typed into its name box and its Open/Save button pressed; Nothing cancels it.
+    ''' Like Responder, but the answer runs once the answering tick is over, so that the dialogs it
+    ''' opens are answered too (Mono fires no tick of a timer while its handler runs). What it throws
+    ''' closes the dialog and is kept in FalloRespuesta.
     ''' </summary>
-    Public Sub ResponderArchivo(Dialogo As FileDialog, Nombre As String)
+    Public FalloRespuesta As Exception
+
+    Public Sub ResponderLuego(Of T As Form)(Accion As Action(Of T))
+        FalloRespuesta = Nothing
+        Responder(Of T)(Sub(f) f.BeginInvoke(New MethodInvoker(
+            Sub()
+                Try
+                    Accion(f)
+                Catch ex As Exception
+                    FalloRespuesta = ex
+                    f.Close()
+                End Try
+            End Sub)))
+    End Sub
+
+    ''' <summary>
+    ''' The next file dialog (Mono's own form of SaveFileDialog and OpenFileDialog) gets the path
+    ''' typed in its file name box and its Save or Open button pressed; Nothing cancels it.
+    ''' </summary>
+    Public Sub ResponderArchivo(Ruta As String)
         Responder(Function(f) f.GetType().Name = "DialogForm",
                   Sub(f)
-                      Dim Campo = Function(n As String) GetType(FileDialog).GetField(n, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(Dialogo)
-                      If Nombre Is Nothing Then
-                          CType(Campo("cancelButton"), Button).PerformClick()
+                      If Ruta Is Nothing Then
+                          f.CancelButton.PerformClick()
                       Else
-                          CType(Campo("fileNameComboBox"), ComboBox).Text = Nombre
-                          CType(Campo("openSaveButton"), Button).PerformClick()
+                          f.Controls.OfType(Of ComboBox)().First(Function(c) c.GetType() Is GetType(ComboBox) And c.DropDownStyle = ComboBoxStyle.DropDown).Text = Ruta
+                          f.AcceptButton.PerformClick()
                       End If
                   End Sub)
     End Sub

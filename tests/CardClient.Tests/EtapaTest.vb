@@ -26,7 +26,7 @@ Public Class EtapaTest
     End Function
 
     Private Sub AbrirEtapa(frm As FrmLibre)
-        ResponderArchivo(frm.Dlg, Gpx)
+        ResponderArchivo(Gpx)
         frm.btnEtapa.PerformClick()
         Assert.True(frm.CEtapa.Visible, "the stage panel is not shown")
         Assert.True(Esperar(Function() frm.CEtapa.lbPlato.Text <> "--", 5))
@@ -62,7 +62,7 @@ Public Class EtapaTest
             Assert.True(Esperar(Function() Placa.GetStatus.consignaS > 3, 3), "the slope did not follow the climb")
 
             Responder(Of FrmNotificar)(Sub(f) f.btnSi.PerformClick())
-            ResponderArchivo(frm.DlgSalvar, csv)
+            ResponderArchivo(csv)
             Assert.True(Esperar(Function() File.Exists(csv), 20), "the end of the route was not reached")
             Assert.True(frm.CLibre.Visible)
             Assert.False(frm.CEtapa.Visible)
@@ -107,7 +107,7 @@ Public Class EtapaTest
     Public Sub CancelarAbortarYFinalizar()
         Dim frm As FrmLibre = ArrancarDemo(0)
         Try
-            ResponderArchivo(frm.Dlg, Nothing)
+            ResponderArchivo(Nothing)
             frm.btnEtapa.PerformClick()
             Assert.True(frm.CLibre.Visible)
             Assert.False(frm.CEtapa.Visible)
@@ -127,7 +127,7 @@ Public Class EtapaTest
 
             Dim csv As String = Path.Combine(Environment.CurrentDirectory, "fin.csv")
             Responder(Of FrmSiNo)(Sub(f) f.btnSi.PerformClick())
-            ResponderArchivo(frm.DlgSalvar, csv)
+            ResponderArchivo(csv)
             frm.CEtapa.btnIniciar.PerformClick()
             Assert.True(File.Exists(csv))
             Assert.True(frm.CLibre.Visible)

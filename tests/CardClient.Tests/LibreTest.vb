@@ -361,21 +361,4 @@ Public Class LibreTest
         Dim p As Point = Ficha.lbValor.PointToScreen(New Point(Ficha.lbValor.Width \ 2, Ficha.lbValor.Height \ 2))
         Process.Start("xdotool", "mousemove " & p.X & " " & p.Y & " click 1").WaitForExit()
     End Sub
-
-    ''' <summary>
-    ''' The next file dialog (Mono's own form) gets that file name and its Open or Save button;
-    ''' Nothing cancels it.
-    ''' </summary>
-    Private Shared Sub ResponderArchivo(Ruta As String)
-        Responder(Function(f) f.GetType().Name = "DialogForm",
-                  Sub(f)
-                      Dim Botones = f.Controls.OfType(Of Button)().Where(Function(b) b.Visible)
-                      If Ruta Is Nothing Then
-                          Botones.First(Function(b) b.Text = "Cancel").PerformClick()
-                      Else
-                          f.Controls.OfType(Of ComboBox)().First(Function(c) c.GetType() Is GetType(ComboBox) And c.DropDownStyle = ComboBoxStyle.DropDown).Text = Ruta
-                          Botones.First(Function(b) b.Text <> "Cancel").PerformClick()
-                      End If
-                  End Sub)
-    End Sub
 End Class

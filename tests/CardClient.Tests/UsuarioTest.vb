@@ -131,28 +131,6 @@ Public Class UsuarioTest
                                          End Sub)
     End Sub
 
-    ''' <summary>
-    ''' Mono's file dialog (a CommonDialog+DialogForm): the path typed into its file name box, then
-    ''' its Save or Open button.
-    ''' </summary>
-    Private Sub Fichero(Ruta As String)
-        Responder(Function(f) f.GetType().Name = "DialogForm",
-                  Sub(f)
-                      Dim todos As List(Of Control) = Controles(f)
-                      todos.OfType(Of ComboBox).First(Function(c) c.GetType() Is GetType(ComboBox) AndAlso c.DropDownStyle = ComboBoxStyle.DropDown).Text = Ruta
-                      todos.OfType(Of Button).First(Function(b) b.Text = "Save" Or b.Text = "Open").PerformClick()
-                  End Sub)
-    End Sub
-
-    Private Function Controles(c As Control) As List(Of Control)
-        Dim l As New List(Of Control)
-        For Each h As Control In c.Controls
-            l.Add(h)
-            l.AddRange(Controles(h))
-        Next
-        Return l
-    End Function
-
     Private Function Lista(l As ListBox) As String
         Return String.Join(",", l.Items.Cast(Of Object))
     End Function
@@ -257,13 +235,13 @@ Public Class UsuarioTest
             Ajustes(frm,
                 Sub(f)
                     f.txNombre.Text = "Eva" : f.txPeso.Text = "61" : f.txAltura.Text = "165" : f.cmbSexo.SelectedIndex = 1
-                    Fichero(Path.Combine(d, "eva.crdus"))
+                    ResponderArchivo(Path.Combine(d, "eva.crdus"))
                     Assert.Equal("", Aviso(f.btnGuardarUsuario))
                     Assert.Equal("F", Leer(Of CUsuario)(Path.Combine(d, "eva.crdus")).Sexo)
                     f.txNombre.Text = "Otro" : f.txPeso.Text = "99" : f.cmbSexo.SelectedIndex = 0
                     Assert.Equal("", Aviso(f.btnAplicarUsuario))
                     Assert.Equal(99.0, Driver(Of KUsuario)("Usuario").Peso)
-                    Fichero(Path.Combine(d, "eva.crdus"))
+                    ResponderArchivo(Path.Combine(d, "eva.crdus"))
                     Assert.Equal("", Aviso(f.btnCargarUsuario))
                     Assert.Equal({"Eva", "61", "165", "1"}, {f.txNombre.Text, f.txPeso.Text, f.txAltura.Text, f.cmbSexo.SelectedIndex.ToString})
                     Assert.Equal("", Aviso(f.btnAplicarUsuario))
@@ -271,12 +249,12 @@ Public Class UsuarioTest
                     f.TabControl1.SelectedTab = f.TbBicicleta
                     f.txNombreBici.Text = "Pista" : f.cmbDiametro.SelectedIndex = 1 : f.txPesoBii.Text = "8"
                     Assert.Equal("", Numero(f.PlatoAñadir, "30"))
-                    Fichero(Path.Combine(d, "pista.crdbi"))
+                    ResponderArchivo(Path.Combine(d, "pista.crdbi"))
                     Assert.Equal("", Aviso(f.btnGuardarBicicleta))
                     f.ListaPlatos.SelectedIndex = 0
                     Assert.Equal("", Aviso(f.PlatoBorrar))
                     f.cmbDiametro.SelectedIndex = 3 : f.txPesoBii.Text = "12"
-                    Fichero(Path.Combine(d, "pista.crdbi"))
+                    ResponderArchivo(Path.Combine(d, "pista.crdbi"))
                     Assert.Equal("", Aviso(f.btnCargarBicicleta))
                     Assert.Equal({"30,39,53", "1", "8"}, {Lista(f.ListaPlatos), f.cmbDiametro.SelectedIndex.ToString, f.txPesoBii.Text})
                     Assert.Equal("", Aviso(f.btnAplicarBicicleta))
@@ -284,11 +262,11 @@ Public Class UsuarioTest
                     f.TabControl1.SelectedTab = f.TbPista
                     f.txNombrePista.Text = "Velodromo" : f.txPresionAtm.Text = "1000" : f.txTemperatura.Text = "20"
                     f.txFactorPista.Text = (1.5).ToString("0.0") : f.txVelAire.Text = "5" : f.txFactorPid.Text = "8"
-                    Fichero(Path.Combine(d, "velodromo.crdpi"))
+                    ResponderArchivo(Path.Combine(d, "velodromo.crdpi"))
                     Assert.Equal("", Aviso(f.btnGuardarPista))
                     f.txTemperatura.Text = "30" : f.txFactorPid.Text = "12"
                     Assert.Equal("", Aviso(f.btnAplicarPista))
-                    Fichero(Path.Combine(d, "velodromo.crdpi"))
+                    ResponderArchivo(Path.Combine(d, "velodromo.crdpi"))
                     Assert.Equal("", Aviso(f.btnCargarPista))
                     Assert.Equal({"20", "8"}, {f.txTemperatura.Text, f.txFactorPid.Text})
                     Assert.Equal("", Aviso(f.btnAplicarPista))

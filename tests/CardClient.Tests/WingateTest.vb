@@ -51,7 +51,7 @@ Public Class WingateTest
             Muestra(640, 112, 154, 102)
 
             Responder(Of FrmNotificar)(Sub(f) f.btnSi.PerformClick())
-            ResponderArchivo(frm.DlgSalvar, csv)
+            ResponderArchivo(csv)
             Assert.True(Esperar(Function() File.Exists(csv), 10), "no CSV")
             Assert.Equal("FINALIZADO", frm.CWingate.lbEstado.Text)
             Dim filas = File.ReadAllLines(csv).Skip(1).Select(Function(l) l.Split(","c).Select(Function(v) Val(v)).ToArray()).ToList()
