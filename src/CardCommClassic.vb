@@ -297,6 +297,27 @@ Public Class CardCommClassic
             Enviar(StIntensidad)
         End Set
     End Property
+    ''' <summary>
+    ''' Logs a sample of the status, as each cadence pulse does.
+    ''' </summary>
+    Protected Sub Registrar()
+        ' Trimming before the add keeps the log at no more than 11001
+        ' entries.
+        Do While Registro.reg.Count > 11000
+            Registro.reg.RemoveAt(0)
+        Loop
+
+        Dim m As New CMedida
+        ' Counts seconds since this object was built; Reset does not move
+        ' TInicio.
+        m.t = DateTime.Now.Subtract(TInicio).TotalSeconds
+        m.r = Status.heartRate
+        m.c = Status.cadence
+        m.p = Status.power
+        m.v = Status.speed
+
+        Registro.reg.Add(m)
+    End Sub
     Protected Sub Sp_DataReceived(ByVal sender As Object, ByVal e As System.IO.Ports.SerialDataReceivedEventArgs) Handles Sp.DataReceived
         BufferRec += Sp.ReadExisting
 
@@ -347,22 +368,7 @@ Public Class CardCommClassic
                                     Status.cadence = 0
                                 End If
 
-                                ' Trimming before the add keeps the log at no more than 11001
-                                ' entries.
-                                Do While Registro.reg.Count > 11000
-                                    Registro.reg.RemoveAt(0)
-                                Loop
-
-                                Dim m As New CMedida
-                                ' Counts seconds since this object was built; Reset does not move
-                                ' TInicio.
-                                m.t = DateTime.Now.Subtract(TInicio).TotalSeconds
-                                m.r = Status.heartRate
-                                m.c = Status.cadence
-                                m.p = Status.power
-                                m.v = Status.speed
-
-                                Registro.reg.Add(m)
+                                Registrar()
                             Case "62" 'Naranja = Boton arriba pulsado o soltado
                                 ' Locked keys skip only this frame, and the loop goes on to the
                                 ' next one in the buffer.

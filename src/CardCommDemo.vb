@@ -52,6 +52,7 @@ Public Class CardCommDemo
             Dim Dif As Double = Date.Now.Subtract(UltimaCadencia).TotalMilliseconds
             If Dif > ProxT Then
                 Status.distancia += Bicicleta.DistanciaPulso / 1000
+                Registrar()
                 ' Advancing by ProxT rather than resetting to Now keeps the leftover time. With a
                 ' 100 ms tick, at most one pulse is counted per tick.
                 UltimaCadencia = UltimaCadencia.AddMilliseconds(ProxT)

@@ -1,16 +1,9 @@
 Imports System.IO
 
 ''' <summary>
-''' The Wingate test (job 19) on the demo board. The demo board keeps no log of samples, so the
-''' test puts into its log (CardCommClassic.Registro) the samples that a board reports while the
-''' rider pedals.
+''' The Wingate test (job 19) on the demo board, whose pedal pulses log the samples.
 ''' </summary>
 Public Class WingateTest
-    Private Sub Muestra(Potencia As Double, Cadencia As Double, Pulso As Double, t As Double)
-        Dim log As CRegistro = GetType(CardCommClassic).GetField("Registro", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(Placa)
-        log.reg.Add(New CMedida With {.t = t, .p = Potencia, .c = Cadencia, .r = Pulso * 10, .v = 40})
-    End Sub
-
     ''' <summary>
     ''' Set-up, warm-up (0 min), "stop pedalling" held while the rider pedals, the brake's torque
     ''' from weight and percentage, the sprint recorded from the board's samples (those before the
@@ -42,24 +35,21 @@ Public Class WingateTest
             frm.emulaCadencia.Value = 0
             Assert.True(Esperar(Function() frm.CWingate.lbEstado.Text = "PEDALEA!!!", 5))
             Assert.Equal(peso * 7.5 * 0.0911056, Placa.GetStatus.consignaP, 6)
-            Muestra(999, 0, 99, 1)
 
             frm.emulaCadencia.Value = 110
             Assert.True(Esperar(Function() frm.CWingate.lbEstado.Text = "WINGATE", 3))
-            Muestra(612, 110, 150, 100)
-            Muestra(655, 115, 152, 101)
-            Muestra(640, 112, 154, 102)
+            frm.emulaHeart.Value = 150
 
             Responder(Of FrmNotificar)(Sub(f) f.btnSi.PerformClick())
             ResponderArchivo(csv)
             Assert.True(Esperar(Function() File.Exists(csv), 10), "no CSV")
             Assert.Equal("FINALIZADO", frm.CWingate.lbEstado.Text)
             Dim filas = File.ReadAllLines(csv).Skip(1).Select(Function(l) l.Split(","c).Select(Function(v) Val(v)).ToArray()).ToList()
-            Dim sprint = filas.Where(Function(v) v(3) > 600).ToList()
-            Assert.Equal({612.0, 655, 640}, sprint.Select(Function(v) v(3)))
-            Assert.Equal({0.0, 1, 2}, sprint.Select(Function(v) Math.Round(v(0) * 60, 6)))
-            Assert.Equal({150.0, 152, 154}, sprint.Select(Function(v) v(6)))
-            Assert.DoesNotContain(filas, Function(v) v(3) = 999)
+            ' Only the sprint's samples: 110 rpm over the 2 s, none of the 80 rpm from before.
+            Assert.True(filas.Count > 5, filas.Count.ToString())
+            Assert.All(filas, Sub(v) Assert.Equal(110.0, v(5)))
+            Assert.All(filas, Sub(v) Assert.True(v(3) > 100, v(3).ToString()))
+            Assert.InRange(filas.Last()(0) * 60, 1, 3)
 
             frm.CWingate.btnIniciar.PerformClick()
             Assert.True(frm.CLibre.Visible)
