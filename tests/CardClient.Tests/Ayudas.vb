@@ -126,8 +126,10 @@ Module Ayudas
     End Function
 
     Public Sub Parar(Procesos As List(Of Process))
-        For Each p In Procesos
-            If Not p.HasExited Then p.Kill()
+        ' SIGTERM, the stand-in before socat: socat then removes its links, which the next start
+        ' would otherwise find at once, still pointing at the old pty.
+        For Each p In Enumerable.Reverse(Procesos)
+            If Not p.HasExited Then Process.Start("kill", p.Id.ToString).WaitForExit()
             p.WaitForExit()
         Next
     End Sub
