@@ -126,9 +126,10 @@ Module Ayudas
     End Function
 
     Public Sub Parar(Procesos As List(Of Process))
-        ' Stopped as kill does, stand-in first, so that socat takes its links away.
+        ' SIGTERM, the stand-in before socat: socat then removes its links, which the next start
+        ' would otherwise find at once, still pointing at the old pty.
         For Each p In Enumerable.Reverse(Procesos)
-            If Not p.HasExited Then Process.Start("kill", p.Id.ToString()).WaitForExit()
+            If Not p.HasExited Then Process.Start("kill", p.Id.ToString).WaitForExit()
             p.WaitForExit()
         Next
     End Sub
