@@ -8,6 +8,7 @@ Imports System.IO
 Module Ayudas
     Private ReadOnly Respuestas As New List(Of KeyValuePair(Of Func(Of Form, Boolean), Action(Of Form)))
     Private WithEvents Reloj As Timer
+    Private ReadOnly Vistos As New HashSet(Of Form)
 
     ''' <summary>
     ''' Makes a new working folder whose config.txt names the board type, and moves into it.
@@ -21,6 +22,12 @@ Module Ayudas
         File.WriteAllText(Path.Combine(d, "config.txt"), Tipo & vbLf & "127.0.0.1" & vbLf)
         Environment.CurrentDirectory = d
         Respuestas.Clear()
+        ' The program never disposes its dialogs; those of an earlier start would go on ticking
+        ' (FrmUsuario's timer reads the board of the type that config.txt names).
+        For Each f In Vistos
+            f.Dispose()
+        Next
+        Vistos.Clear()
         Return d
     End Function
 
@@ -42,6 +49,7 @@ Module Ayudas
     Private Sub Reloj_Tick(sender As Object, e As EventArgs) Handles Reloj.Tick
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
             If Not f.Visible OrElse Not f.Modal Then Continue For
+            Vistos.Add(f)
             Dim r = Respuestas.FirstOrDefault(Function(x) x.Key(f))
             If r.Value Is Nothing Then Continue For
             Respuestas.Remove(r)
