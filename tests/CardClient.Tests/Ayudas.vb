@@ -28,6 +28,10 @@ Module Ayudas
             f.Dispose()
         Next
         Vistos.Clear()
+        ' As in a new process: no settings in memory.
+        General.Usuario = Nothing
+        General.Bicicleta = Nothing
+        General.Pista = Nothing
         Return d
     End Function
 
