@@ -8,6 +8,7 @@ Imports System.IO
 Module Ayudas
     Private ReadOnly Respuestas As New List(Of KeyValuePair(Of Func(Of Form, Boolean), Action(Of Form)))
     Private WithEvents Reloj As Timer
+    Private ReadOnly Respondidos As New List(Of Form)
 
     ''' <summary>
     ''' Makes a new working folder whose config.txt names the board type, and moves into it.
@@ -21,6 +22,12 @@ Module Ayudas
         File.WriteAllText(Path.Combine(d, "config.txt"), Tipo & vbLf & "127.0.0.1" & vbLf)
         Environment.CurrentDirectory = d
         Respuestas.Clear()
+        ' The earlier start's dialogs end with it: a closed modal dialog is only hidden, and
+        ' FrmUsuario's timer would go on reading General.Placa.
+        For Each f In Respondidos
+            f.Dispose()
+        Next
+        Respondidos.Clear()
         Return d
     End Function
 
@@ -45,6 +52,7 @@ Module Ayudas
             Dim r = Respuestas.FirstOrDefault(Function(x) x.Key(f))
             If r.Value Is Nothing Then Continue For
             Respuestas.Remove(r)
+            Respondidos.Add(f)
             r.Value.Invoke(f)
             Exit Sub
         Next

@@ -9,15 +9,31 @@ Public Class PlacasTest
     Private Const Usb As Integer = 8
 
     ''' <summary>
-    ''' The port dialog answered with the stand-in's port: it must be listed, then Conectar.
+    ''' The port dialog answered with the stand-in's port, then Conectar. Were the port not listed,
+    ''' the dialog is closed and the start left (FrmReintentar's Cancel, or Yes to the W3 board's
+    ''' question): the test fails instead of waiting.
     ''' </summary>
     Private Shared Sub ElegirPuerto(Puerto As String)
         Responder(Of FrmScanSerialPorts)(
             Sub(f)
-                Assert.Contains(Puerto, f.cmbComs.Items.Cast(Of String))
-                f.cmbComs.SelectedItem = Puerto
-                f.Button1.PerformClick()
+                If f.cmbComs.Items.Contains(Puerto) Then
+                    f.cmbComs.SelectedItem = Puerto
+                    f.Button1.PerformClick()
+                Else
+                    Responder(Of FrmReintentar)(Sub(r) r.btnSalir.PerformClick())
+                    Responder(Of FrmSiNo)(Sub(r) r.DialogResult = DialogResult.Yes)
+                    f.Close()
+                End If
             End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' A new program's start: a fresh folder, and no board left from an earlier start, which
+    ''' FrmLibre would brake when it closes.
+    ''' </summary>
+    Private Shared Sub Nuevo(Tipo As Integer)
+        Carpeta(Tipo)
+        General.Placa = Nothing
     End Sub
 
     ''' <summary>
@@ -61,7 +77,7 @@ Public Class PlacasTest
     <InlineData(2)>
     <InlineData(3)>
     Public Sub ArrancaConLaPlaca(Tipo As Integer)
-        Carpeta(Tipo)
+        Nuevo(Tipo)
         Dim placa As List(Of Process) = ArrancarPlaca(Tipo, 87, 143, Usb)
         Dim frm As FrmLibre = Nothing
         Try
@@ -87,6 +103,8 @@ Public Class PlacasTest
         Finally
             If frm IsNot Nothing Then Cerrar(frm)
             Parar(placa)
+            ' No wrong key's time is left to close the next classic start.
+            My.Computer.Registry.CurrentUser.DeleteValue("li", False)
         End Try
     End Sub
 
@@ -97,7 +115,7 @@ Public Class PlacasTest
     ''' </summary>
     <Fact>
     Public Sub ClaveErroneaDaElModoDemoYOtraEnUnMinutoCierra()
-        Carpeta(PLACA_CLASICA)
+        Nuevo(PLACA_CLASICA)
         My.Computer.Registry.CurrentUser.DeleteValue("li", False)
         Dim placa As List(Of Process) = ArrancarPlaca(PLACA_CLASICA, 80, 120, Usb)
         Dim frm As FrmLibre = Nothing
@@ -106,27 +124,33 @@ Public Class PlacasTest
             ElegirPuerto("/dev/ttyUSB" & Usb)
             ClaveErronea()
             Anotar(avisos)
+            Anotar(avisos)
             frm = Arrancar()
-            Assert.False(frm.IsDisposed)
+            Assert.True(Esperar(Function() frm.CtCadencia.Valor = "80", 5), "the demo mode does not run")
             Assert.Equal({"ERROR EN LA CLAVE." & vbCrLf & "EJECUCIÓN EN MODO DEMO (5 MINUTOS)"}, avisos)
             Assert.True(Campo("ErrorEnClve").GetValue(frm))
             Assert.Null(My.Computer.Registry.CurrentUser.GetValue("sn"))
             ' The five minutes are not waited: the demo's start is moved back past them.
-            Anotar(avisos)
             Campo("TErrorClave").SetValue(frm, Now.AddSeconds(-301))
             Assert.True(Esperar(Function() frm.IsDisposed, 5), "the demo time did not end")
             Assert.Equal("Tiempo de pruebas agotado", avisos.Last)
 
+            ' The program started again, with the board on a new link.
+            Parar(placa)
+            placa = ArrancarPlaca(PLACA_CLASICA, 80, 120, Usb)
             ElegirPuerto("/dev/ttyUSB" & Usb)
             ClaveErronea()
-            frm = New FrmLibre
-            frm.Show()
-            Assert.True(Esperar(Function() frm.IsDisposed, 30), "a second wrong key did not close")
+            Anotar(avisos)
+            frm = Arrancar()
+            Assert.True(frm.IsDisposed, "a second wrong key did not close")
+            ' Neither the notice nor the settings dialog came.
             Assert.Equal(2, avisos.Count)
-            Assert.Equal(0, Pendientes())
+            Assert.Equal(2, Pendientes())
         Finally
             If frm IsNot Nothing Then Cerrar(frm)
             Parar(placa)
+            ' No wrong key's time is left to close the next classic start.
+            My.Computer.Registry.CurrentUser.DeleteValue("li", False)
         End Try
     End Sub
 
@@ -136,9 +160,7 @@ Public Class PlacasTest
     ''' </summary>
     <Fact>
     Public Sub SinPlacaReintentarPreguntaOtraVezYCancelarSale()
-        Carpeta(PLACA_PWM)
-        ' As in a new program, no board is left from before: leaving, FrmLibre would brake it.
-        General.Placa = Nothing
+        Nuevo(PLACA_PWM)
         Responder(Of FrmScanSerialPorts)(Sub(f) f.Close())
         Responder(Of FrmReintentar)(Sub(f) f.btnReintentar.PerformClick())
         Responder(Of FrmScanSerialPorts)(Sub(f) f.Close())
@@ -146,7 +168,7 @@ Public Class PlacasTest
         Dim frm As New FrmLibre
         Try
             frm.Show()
-            Assert.True(Esperar(Function() frm.IsDisposed, 30), "Cancel did not leave")
+            Assert.True(Esperar(Function() frm.IsDisposed, 10), "Cancel did not leave")
             Assert.Equal(0, Pendientes())
         Finally
             Cerrar(frm)
@@ -159,7 +181,7 @@ Public Class PlacasTest
     ''' </summary>
     <Fact>
     Public Sub DialogoDePuertosRecuerdaYEscanea()
-        Carpeta(PLACA_PWM)
+        Nuevo(PLACA_PWM)
         Dim mudo As String = "/dev/ttyUSB" & Usb
         Dim conPlaca As String = "/dev/ttyUSB" & (Usb + 1)
         Dim placa As List(Of Process) = ArrancarPlaca(PLACA_PWM, 80, 120, Usb + 1)
@@ -172,14 +194,25 @@ Public Class PlacasTest
             Assert.Equal(mudo, dlg.Nombre)
 
             Dim recordado As String = ""
+            Dim lista As New List(Of String)
             dlg = New FrmScanSerialPorts
+            ' Should Scan find nothing, its notice is accepted and the dialog left: the test fails
+            ' instead of waiting.
+            Responder(Of FrmNotificar)(
+                Sub(f)
+                    f.btnSi.PerformClick()
+                    dlg.Close()
+                End Sub)
             Responder(Of FrmScanSerialPorts)(
                 Sub(f)
-                    Assert.Contains(conPlaca, f.cmbComs.Items.Cast(Of String))
+                    lista.AddRange(f.cmbComs.Items.Cast(Of String))
                     recordado = f.cmbComs.SelectedItem
-                    f.btnScanear.PerformClick()
+                    ' Clicked from the message loop, so that the answers' timer is free for the
+                    ' dialogs that Scan may open.
+                    f.BeginInvoke(New Action(AddressOf f.btnScanear.PerformClick))
                 End Sub)
             Assert.Equal(DialogResult.OK, dlg.ShowDialog())
+            Assert.Contains(conPlaca, lista)
             Assert.Equal(mudo, recordado)
             Assert.Equal(conPlaca, dlg.Nombre)
 
