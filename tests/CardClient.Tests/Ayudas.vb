@@ -32,6 +32,7 @@ Module Ayudas
         General.Usuario = Nothing
         General.Bicicleta = Nothing
         General.Pista = Nothing
+        General.Placa = Nothing
         Return d
     End Function
 

@@ -9,16 +9,24 @@ Public Class PlacasTest
     Private Const Usb As Integer = 8
 
     ''' <summary>
-    ''' The port dialog answered with the stand-in's port: it must be listed, then Conectar.
+    ''' The port dialog answered with the stand-in's port, then Conectar. Were the port not listed,
+    ''' the dialog is closed and the start left (FrmReintentar's Cancel, or Yes to the W3 board's
+    ''' question): the test fails instead of waiting.
     ''' </summary>
     Private Shared Sub ElegirPuerto(Puerto As String)
         Responder(Of FrmScanSerialPorts)(
             Sub(f)
-                Assert.Contains(Puerto, f.cmbComs.Items.Cast(Of String))
-                f.cmbComs.SelectedItem = Puerto
-                f.Button1.PerformClick()
+                If f.cmbComs.Items.Contains(Puerto) Then
+                    f.cmbComs.SelectedItem = Puerto
+                    f.Button1.PerformClick()
+                Else
+                    Responder(Of FrmReintentar)(Sub(r) r.btnSalir.PerformClick())
+                    Responder(Of FrmSiNo)(Sub(r) r.DialogResult = DialogResult.Yes)
+                    f.Close()
+                End If
             End Sub)
     End Sub
+
 
     ''' <summary>
     ''' Mono's InputBox is a plain form with the title the call gives; it gets a key that has not
@@ -87,6 +95,8 @@ Public Class PlacasTest
         Finally
             If frm IsNot Nothing Then Cerrar(frm)
             Parar(placa)
+            ' No wrong key's time is left to close the next classic start.
+            My.Computer.Registry.CurrentUser.DeleteValue("li", False)
         End Try
     End Sub
 
@@ -106,27 +116,33 @@ Public Class PlacasTest
             ElegirPuerto("/dev/ttyUSB" & Usb)
             ClaveErronea()
             Anotar(avisos)
+            Anotar(avisos)
             frm = Arrancar()
-            Assert.False(frm.IsDisposed)
+            Assert.True(Esperar(Function() frm.CtCadencia.Valor = "80", 5), "the demo mode does not run")
             Assert.Equal({"ERROR EN LA CLAVE." & vbCrLf & "EJECUCIÓN EN MODO DEMO (5 MINUTOS)"}, avisos)
             Assert.True(Campo("ErrorEnClve").GetValue(frm))
             Assert.Null(My.Computer.Registry.CurrentUser.GetValue("sn"))
             ' The five minutes are not waited: the demo's start is moved back past them.
-            Anotar(avisos)
             Campo("TErrorClave").SetValue(frm, Now.AddSeconds(-301))
             Assert.True(Esperar(Function() frm.IsDisposed, 5), "the demo time did not end")
             Assert.Equal("Tiempo de pruebas agotado", avisos.Last)
 
+            ' The program started again, with the board on a new link.
+            Parar(placa)
+            placa = ArrancarPlaca(PLACA_CLASICA, 80, 120, Usb)
             ElegirPuerto("/dev/ttyUSB" & Usb)
             ClaveErronea()
-            frm = New FrmLibre
-            frm.Show()
-            Assert.True(Esperar(Function() frm.IsDisposed, 30), "a second wrong key did not close")
+            Anotar(avisos)
+            frm = Arrancar()
+            Assert.True(frm.IsDisposed, "a second wrong key did not close")
+            ' Neither the notice nor the settings dialog came.
             Assert.Equal(2, avisos.Count)
-            Assert.Equal(0, Pendientes())
+            Assert.Equal(2, Pendientes())
         Finally
             If frm IsNot Nothing Then Cerrar(frm)
             Parar(placa)
+            ' No wrong key's time is left to close the next classic start.
+            My.Computer.Registry.CurrentUser.DeleteValue("li", False)
         End Try
     End Sub
 
@@ -137,8 +153,6 @@ Public Class PlacasTest
     <Fact>
     Public Sub SinPlacaReintentarPreguntaOtraVezYCancelarSale()
         Carpeta(PLACA_PWM)
-        ' As in a new program, no board is left from before: leaving, FrmLibre would brake it.
-        General.Placa = Nothing
         Responder(Of FrmScanSerialPorts)(Sub(f) f.Close())
         Responder(Of FrmReintentar)(Sub(f) f.btnReintentar.PerformClick())
         Responder(Of FrmScanSerialPorts)(Sub(f) f.Close())
@@ -146,7 +160,7 @@ Public Class PlacasTest
         Dim frm As New FrmLibre
         Try
             frm.Show()
-            Assert.True(Esperar(Function() frm.IsDisposed, 30), "Cancel did not leave")
+            Assert.True(Esperar(Function() frm.IsDisposed, 10), "Cancel did not leave")
             Assert.Equal(0, Pendientes())
         Finally
             Cerrar(frm)
@@ -172,14 +186,25 @@ Public Class PlacasTest
             Assert.Equal(mudo, dlg.Nombre)
 
             Dim recordado As String = ""
+            Dim lista As New List(Of String)
             dlg = New FrmScanSerialPorts
+            ' Should Scan find nothing, its notice is accepted and the dialog left: the test fails
+            ' instead of waiting.
+            Responder(Of FrmNotificar)(
+                Sub(f)
+                    f.btnSi.PerformClick()
+                    dlg.Close()
+                End Sub)
             Responder(Of FrmScanSerialPorts)(
                 Sub(f)
-                    Assert.Contains(conPlaca, f.cmbComs.Items.Cast(Of String))
+                    lista.AddRange(f.cmbComs.Items.Cast(Of String))
                     recordado = f.cmbComs.SelectedItem
-                    f.btnScanear.PerformClick()
+                    ' Clicked from the message loop, so that the answers' timer is free for the
+                    ' dialogs that Scan may open.
+                    f.BeginInvoke(New Action(AddressOf f.btnScanear.PerformClick))
                 End Sub)
             Assert.Equal(DialogResult.OK, dlg.ShowDialog())
+            Assert.Contains(conPlaca, lista)
             Assert.Equal(mudo, recordado)
             Assert.Equal(conPlaca, dlg.Nombre)
 
