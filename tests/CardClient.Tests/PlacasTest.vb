@@ -27,7 +27,6 @@ Public Class PlacasTest
             End Sub)
     End Sub
 
-
     ''' <summary>
     ''' Mono's InputBox is a plain form with the title the call gives; it gets a key that has not
     ''' the shape of a valid one, so it can never be right.
