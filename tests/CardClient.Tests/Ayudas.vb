@@ -103,6 +103,8 @@ Module Ayudas
         Dim frm As FrmLibre = Arrancar()
         frm.emulaCadencia.Value = Cadencia
         frm.emulaHeart.Value = Pulso
+        ' The first refresh sets the status and the clocks that the buttons' handlers read.
+        Esperar(Function() frm.CtCadencia.Valor = Cadencia.ToString(), 5)
         Return frm
     End Function
 

@@ -2,16 +2,6 @@ Imports System.IO
 
 Public Class EsfuerzoTest
     ''' <summary>
-    ''' The demo board at 80 rpm, once the live view has shown it: its first refresh starts the lap
-    ''' clock, which the tests' modes leave alone.
-    ''' </summary>
-    Private Function Arrancado() As FrmLibre
-        Dim frm As FrmLibre = ArrancarDemo(80, 120)
-        Esperar(Function() frm.CtCadencia.Valor = "80", 5)
-        Return frm
-    End Function
-
-    ''' <summary>
     ''' A short set-up: 1 s of warm-up at 60 W, steps of 4 s from 75 W rising by 25 W with a 1 s
     ''' ramp and a 1 s pause, the end after more than 1 s below 50 rpm, recoveries of 1 s at 40 W
     ''' and 20 W.
@@ -40,7 +30,7 @@ Public Class EsfuerzoTest
     ''' </summary>
     <Fact>
     Public Sub PruebaGuardadaCargadaYCorrida()
-        Dim frm As FrmLibre = Arrancado()
+        Dim frm As FrmLibre = ArrancarDemo()
         Try
             Dim prueba As String = Path.GetFullPath("prueba.crdes")
             Dim csv As String = Path.GetFullPath("prueba.csv")
@@ -99,7 +89,7 @@ Public Class EsfuerzoTest
     ''' </summary>
     <Fact>
     Public Sub DatosMalosNoCierranNiGuardan()
-        Dim frm As FrmLibre = Arrancado()
+        Dim frm As FrmLibre = ArrancarDemo()
         Try
             ResponderLuego(Of FrmPruebaEsfuerzo)(Sub(f) f.btnCancelar.PerformClick())
             frm.btnEsfuerzo.PerformClick()
@@ -153,7 +143,7 @@ Public Class EsfuerzoTest
     ''' </summary>
     <Fact>
     Public Sub AbortarYFinalizar()
-        Dim frm As FrmLibre = Arrancado()
+        Dim frm As FrmLibre = ArrancarDemo()
         Try
             Dim placa As CStatus = General.Placa.GetStatus
             Dim csv As String = Path.GetFullPath("fin.csv")
@@ -223,7 +213,7 @@ Public Class EsfuerzoTest
     ''' </summary>
     <Fact>
     Public Sub CadenciaBajaSoloCuentaEnLaRampa()
-        Dim frm As FrmLibre = Arrancado()
+        Dim frm As FrmLibre = ArrancarDemo()
         Try
             ResponderLuego(Of FrmPruebaEsfuerzo)(
                 Sub(f)

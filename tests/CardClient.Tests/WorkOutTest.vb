@@ -2,16 +2,6 @@ Imports System.IO
 
 Public Class WorkOutTest
     ''' <summary>
-    ''' The demo board at 80 rpm, once the live view has shown it: its first refresh starts the lap
-    ''' clock, which the tests' modes leave alone.
-    ''' </summary>
-    Private Function Arrancado() As FrmLibre
-        Dim frm As FrmLibre = ArrancarDemo(80, 120)
-        Esperar(Function() frm.CtCadencia.Valor = "80", 5)
-        Return frm
-    End Function
-
-    ''' <summary>
     ''' The phases of the editor as "min:seg Tipo Valor", joined by "|".
     ''' </summary>
     Private Function Fases(f As FrmWorkOut) As String
@@ -32,7 +22,7 @@ Public Class WorkOutTest
     ''' </summary>
     <Fact>
     Public Sub WorkoutEditadoGuardadoYCorrido()
-        Dim frm As FrmLibre = Arrancado()
+        Dim frm As FrmLibre = ArrancarDemo()
         Try
             Dim plan As String = Path.GetFullPath("plan.crdwo")
             Dim csv As String = Path.GetFullPath("plan.csv")
@@ -97,7 +87,7 @@ Public Class WorkOutTest
     ''' </summary>
     <Fact>
     Public Sub EditorCompruebaLasFases()
-        Dim frm As FrmLibre = Arrancado()
+        Dim frm As FrmLibre = ArrancarDemo()
         Try
             Dim avisos As New List(Of String)
             For i = 1 To 3
@@ -162,7 +152,7 @@ Public Class WorkOutTest
     ''' </summary>
     <Fact>
     Public Sub AbortarYFinalizar()
-        Dim frm As FrmLibre = Arrancado()
+        Dim frm As FrmLibre = ArrancarDemo()
         Try
             Dim placa As CStatus = General.Placa.GetStatus
             Dim csv As String = Path.GetFullPath("fin.csv")
