@@ -51,10 +51,10 @@ Partial Class CtEtapa
         '
         Me.pnlMapa.BackColor = System.Drawing.Color.White
         Me.pnlMapa.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.pnlMapa.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.pnlMapa.Dock = System.Windows.Forms.DockStyle.Top
         Me.pnlMapa.Location = New System.Drawing.Point(0, 0)
         Me.pnlMapa.Name = "pnlMapa"
-        Me.pnlMapa.Size = New System.Drawing.Size(300, 140)
+        Me.pnlMapa.Size = New System.Drawing.Size(300, 340)
         Me.pnlMapa.TabIndex = 0
         '
         'pnlDatos
