@@ -1,7 +1,7 @@
 ''' <summary>
-''' Average weighted by time. The first call after Reset only starts the clock. Each later value is
-''' weighted by the milliseconds since the previous call, so 100 then 200, each held 1 s, average
-''' 150.
+''' Average weighted by time. The first call after Reset only starts the clock. Each value is
+''' weighted by the milliseconds it was held, up to the next call, so 100 then 200, each held 1 s,
+''' average 150.
 ''' </summary>
 Public Class CMediaParam
     Private TMedidaInicio As DateTime
@@ -23,12 +23,15 @@ Public Class CMediaParam
             mValor = value
             mMaximo = value
             mTotal = 0
+            mTTotal = 0
             Exit Sub
         End If
         Dim i = DateTime.Now.Subtract(TMedidaAnt).TotalMilliseconds
         TMedidaAnt = DateTime.Now
-        mTotal += (i) * value
-        Me.Media = mTotal / DateTime.Now.Subtract(TMedidaInicio).TotalMilliseconds
+        mTotal += (i) * mValor
+        mTTotal += i
+        mValor = value
+        If mTTotal > 0 Then Me.Media = mTotal / mTTotal
         ' Maximo changes only when a later value exceeds the first one.
         If value > mMaximo Then
             mMaximo = value

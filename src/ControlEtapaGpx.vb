@@ -114,7 +114,7 @@ Public Class ControlEtapaGpx
         ' Starts the smoothing at the first elevation so the filtered profile does not ramp up
         ' from 0.
         filtroEle.SetValue(Val(dt.Rows(0)("ele")))
-        Dim gradostorad = 0.022619467105846513
+        Dim gradostorad = PI / 180
         AlturaMinima = Val(dt.Rows(0)("ele"))
         AlturaMaxima = Val(dt.Rows(0)("ele"))
         ' Projects latitude and longitude onto a sphere of radius 6371000 m, so x and y are in
@@ -291,6 +291,7 @@ Public Class ControlEtapaGpx
             minA += onm
         End While
 
+        fuente.Dispose()
         G.DrawLines(penRelieve, PolyRelieve.ToArray)
 
         ' The marker goes on the first kept point at or beyond PosActual. Beyond the route's end,
@@ -309,6 +310,7 @@ Public Class ControlEtapaGpx
                     pt.Y = TTransY(0)
                 End If
                 G.DrawEllipse(p, pt.X - 4, pt.Y - 4, 8, 8)
+                p.Dispose()
                 Exit For
             End If
         Next
@@ -333,6 +335,7 @@ Public Class ControlEtapaGpx
                 pt.Y = pnlC.Height - (10 + (dr("y") - YMin) * (pnlC.Height - 20) / (YMax - YMin))
 
                 G.DrawEllipse(p, pt.X - 4, pt.Y - 4, 8, 8)
+                p.Dispose()
                 Exit For
             End If
         Next

@@ -47,7 +47,9 @@ Public Class ControlStatus
         Try
             ' Clone copies the columns only; the rows are copied below.
             Dim Tbaux = TbDatos.Clone()
-            If MaxT > 60 Then
+            ' Windows of 60 s or less are copied whole only while the session is still shorter than
+            ' the window.
+            If MaxT > 60 OrElse TbDatos.Rows(TbDatos.Rows.Count - 1)("Num") > MaxT Then
                 ' Example: if the last Num is 500 and MaxT is 300, TMin is 200, and only rows from
                 ' Num 200 onward are kept.
                 Dim TMin = TbDatos.Rows(TbDatos.Rows.Count - 1)("Num") - MaxT
@@ -118,7 +120,8 @@ Public Class ControlStatus
                     End If
                 Next
 
-                ' Rounds the peak up to the next fixed step; a 350 W peak gives a 400 scale.
+                ' Rounds the peak up to the next fixed step; a 350 W peak gives a 400 scale, and past
+                ' 1200 the next multiple of 200.
                 If PwrMAx <= 100 Then
                     MaxPwr = 100
                 ElseIf PwrMAx <= 200 Then
@@ -131,6 +134,8 @@ Public Class ControlStatus
                     MaxPwr = 1000
                 ElseIf PwrMAx <= 1200 Then
                     MaxPwr = 1200
+                Else
+                    MaxPwr = Math.Ceiling(PwrMAx / 200) * 200
                 End If
                 If TorMax <= 100 Then
                     MaxTorke = 100
@@ -144,6 +149,8 @@ Public Class ControlStatus
                     MaxTorke = 1000
                 ElseIf TorMax <= 1200 Then
                     MaxTorke = 1200
+                Else
+                    MaxTorke = Math.Ceiling(TorMax / 200) * 200
                 End If
             End If
 
@@ -166,15 +173,16 @@ Public Class ControlStatus
             G.DrawString("P", ftit, Brushes.LightGray, 99, pnl.Height - 40 + 2)
 
             Dim p2 As New Pen(Color.LightGray, 1)
+            Dim fEscala = New Font("Arial", 10)
             For e1 = 0 To 4
                 Linea(G, p2, 0, Altura * e1 / 4, Anchura, Altura * e1 / 4)
                 If e1 = 0 Then Continue For
                 ' Heart rate and cadence always use a fixed 0–200 scale, while power and torque
                 ' use the computed ones. The baseline at e1 = 0 gets no label.
-                G.DrawString(200 * e1 / 4, New Font("Arial", 10), Brushes.Black, 10, IniY - 10 - Altura * e1 / 4)
-                G.DrawString(200 * e1 / 4, New Font("Arial", 10), Brushes.Black, 40, IniY - 10 - Altura * e1 / 4)
-                G.DrawString(MaxPwr * e1 / 4, New Font("Arial", 10), Brushes.Black, 70, IniY - 10 - Altura * e1 / 4)
-                G.DrawString(MaxTorke * e1 / 4, New Font("Arial", 10), Brushes.Black, 100, IniY - 10 - Altura * e1 / 4)
+                G.DrawString(200 * e1 / 4, fEscala, Brushes.Black, 10, IniY - 10 - Altura * e1 / 4)
+                G.DrawString(200 * e1 / 4, fEscala, Brushes.Black, 40, IniY - 10 - Altura * e1 / 4)
+                G.DrawString(MaxPwr * e1 / 4, fEscala, Brushes.Black, 70, IniY - 10 - Altura * e1 / 4)
+                G.DrawString(MaxTorke * e1 / 4, fEscala, Brushes.Black, 100, IniY - 10 - Altura * e1 / 4)
             Next
             ' Puts a vertical grid line every 60 s, or every second for windows of 60 s or less.
             Dim ini As Integer = 60
@@ -255,6 +263,9 @@ Public Class ControlStatus
             If pttm.Count > 3 Then G.DrawLines(prTm, pttm.ToArray())
             If ptpw.Count > 3 Then G.DrawLines(prPw, ptpw.ToArray())
             If pttw.Count > 3 Then G.DrawLines(prTw, pttw.ToArray())
+            For Each o As IDisposable In {p1, p2, ftit, fEscala, prHr, prCa, prPm, prPw, prTm, prTw}
+                o.Dispose()
+            Next
         Catch ex As Exception
             Dim e = 0
         End Try

@@ -131,8 +131,8 @@ Partial Public Class FrmLibre
         ' columns.
         DsAnalisis = New DataSet()
         DsAnalisis.Tables.Add(TbNueva)
-        If Not File.Exists(PathData & "Data.xml") Then DsAnalisis.WriteXml("Data.xml")
-        DsAnalisis.ReadXml("Data.xml")
+        If Not File.Exists(PathData & "Data.xml") Then DsAnalisis.WriteXml(PathData & "Data.xml")
+        DsAnalisis.ReadXml(PathData & "Data.xml")
         TbPruebas = DsAnalisis.Tables("Pruebas")
     End Sub
     Private Sub FrmLibre_Load(sender As Object, e As System.EventArgs) Handles MyBase.Load

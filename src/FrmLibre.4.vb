@@ -381,6 +381,8 @@ Partial Public Class FrmLibre
                 Wingate.estado = "WARMUP"
                 CWingate.btnAbortar.Enabled = False
                 Wingate.TInicio = DateTime.Now
+                ' The warm-up counts from the start, not from the set-up dialog.
+                Wingate.TIniWarm = DateTime.Now
                 CWingate.btnIniciar.Text = "Finalizar"
 
                 TimerWingate.Enabled = True

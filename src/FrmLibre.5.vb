@@ -27,9 +27,12 @@ Partial Public Class FrmLibre
         ' config.txt must hold the board type as an integer on its first line and the address on
         ' its second.
         Dim f As New StreamReader("config.txt")
-        TipoPlaca = Convert.ToInt32(f.ReadLine())
-        IPPlaca = f.ReadLine()
-        f.Close()
+        Try
+            TipoPlaca = Convert.ToInt32(f.ReadLine())
+            IPPlaca = f.ReadLine()
+        Finally
+            f.Close()
+        End Try
 
         Application.DoEvents()
         '-----------------------------------------------------------------------------------------
@@ -157,7 +160,7 @@ Partial Public Class FrmLibre
                         Dim Tmp As New FrmReintentar
                         Dim resp As DialogResult = Tmp.ShowDialog()
                         Tmp = Nothing
-                        If resp = Windows.Forms.DialogResult.Retry Then Continue While
+                        If resp = Windows.Forms.DialogResult.Retry Then FrmA.Close() : Continue While
                         ' Ignore falls back to the demo card and shows the emulation panel.
                         If resp = Windows.Forms.DialogResult.Ignore Then
                             Placa = New CardCommDemo("None")
@@ -167,6 +170,7 @@ Partial Public Class FrmLibre
                         End If
                         If resp = Windows.Forms.DialogResult.Cancel Then
                             CancelarALoBurro = True
+                            FrmA.Close()
                             Close()
                             Exit Sub
                         End If

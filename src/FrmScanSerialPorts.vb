@@ -26,9 +26,13 @@ Public Class FrmScanSerialPorts
         Return Comunicado
     End Function
     Private Sub threadTask()
-        spProbar.Open()
-        spProbar.Close()
-        Comunicado = True
+        ' A port that cannot be opened is only not answered.
+        Try
+            spProbar.Open()
+            spProbar.Close()
+            Comunicado = True
+        Catch ex As Exception
+        End Try
     End Sub
     Private Function Escanear(ByVal spn As String) As Boolean
         lbComMirado.Text = spn
@@ -65,6 +69,7 @@ Public Class FrmScanSerialPorts
 
         Catch ex As Exception
             Dim i As Integer = 0
+            sp.Close()
         End Try
 
         Return False
@@ -111,6 +116,7 @@ Public Class FrmScanSerialPorts
             p = pp
             If Escanear(pp) Then
                 ok = True
+                Exit For
             End If
         Next
         If ok Then
@@ -138,13 +144,16 @@ Public Class FrmScanSerialPorts
         Dim keySR2 As RegistryKey = keySR.CreateSubKey("Lorviro")
         Dim keySR3 As RegistryKey = keySR2.CreateSubKey("Port")
         keySR3.SetValue("Port", Nombre)
+        keySR3.Close() : keySR2.Close() : keySR.Close()
     End Sub
     Private Function GetCfg() As String
         Dim keyCu As RegistryKey = Registry.CurrentUser
         Dim keySR As RegistryKey = keyCu.CreateSubKey("Lorviro")
         Dim keySR2 As RegistryKey = keySR.CreateSubKey("Lorviro")
         Dim keySR3 As RegistryKey = keySR2.CreateSubKey("Port")
-        Return keySR3.GetValue("Port")
+        Dim Port As String = keySR3.GetValue("Port")
+        keySR3.Close() : keySR2.Close() : keySR.Close()
+        Return Port
 
     End Function
 End Class

@@ -46,12 +46,14 @@ Module General
         Dim si As New FrmSiNo()
         si.lbPregunta.Text = Mensaje
         Dim r As Boolean = (si.ShowDialog() = System.Windows.Forms.DialogResult.Yes)
+        si.Dispose()
         Return r
     End Function
     Public Sub Notificar(Mensaje As String)
         Dim nt As New FrmNotificar()
         nt.lbPregunta.Text = Mensaje
         nt.ShowDialog()
+        nt.Dispose()
     End Sub
 
 End Module

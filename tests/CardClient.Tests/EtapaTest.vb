@@ -1,8 +1,8 @@
 Imports System.IO
 
 ''' <summary>
-''' The stage (job 18): a GPX route of 318 m (etapa.gpx: 60 m flat, a 10 % climb of 200 m, then
-''' flat again) on the demo board.
+''' The stage (job 18): a GPX route of 260 m as the stage measures it (etapa.gpx: a flat start,
+''' a climb, then flat again) on the demo board.
 ''' </summary>
 Public Class EtapaTest
     Private ReadOnly Gpx As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "etapa.gpx")
@@ -73,6 +73,16 @@ Public Class EtapaTest
         Finally
             Cerrar(frm)
         End Try
+    End Sub
+
+    ''' <summary>
+    ''' A route along the equator over 0.01 degree of longitude is 1112 m long.
+    ''' </summary>
+    <Fact>
+    Public Sub LongitudDeLaRuta()
+        Dim Ruta As String = Path.Combine(Carpeta(PLACA_PWM), "ecuador.gpx")
+        File.WriteAllText(Ruta, "<gpx><trk><trkseg><trkpt lat=""0"" lon=""0""><ele>0</ele></trkpt><trkpt lat=""0"" lon=""0.01""><ele>0</ele></trkpt></trkseg></trk></gpx>")
+        Assert.Equal(1112, New ControlEtapaGpx(New Panel, New Panel, Ruta).GetTotalDist(), 0)
     End Sub
 
     ''' <summary>

@@ -353,6 +353,50 @@ Public Class LibreTest
     End Sub
 
     ''' <summary>
+    ''' The tiles' and laps' averages weigh each reading by the time it was held: 100 then 200,
+    ''' each held alike, average 150.
+    ''' </summary>
+    <Fact>
+    Public Sub MediaPorTiempo()
+        Dim Media As New CMediaParam
+        Media.SetValue(100)
+        Threading.Thread.Sleep(300)
+        Media.SetValue(200)
+        Threading.Thread.Sleep(300)
+        Media.SetValue(0)
+        Assert.InRange(Media.Media, 140, 160)
+    End Sub
+
+    ''' <summary>
+    ''' The profile chart of the ride: a 1500 W sprint in the last 30 s of a 2-minute ride, drawn
+    ''' in a 1-minute window, has its power line at the right end, below the top of a scale that
+    ''' rounds the peak up to 1600.
+    ''' </summary>
+    <Fact>
+    Public Sub PerfilDelRecorrido()
+        Dim frm As FrmLibre = ArrancarDemo()
+        Try
+            Dim Tabla As New DataTable
+            For Each c In {"Num", "ppm", "rpm", "wat", "watRef", "torque", "torqueRef"}
+                Tabla.Columns.Add(c, GetType(Double))
+            Next
+            For n = 0 To 120
+                Tabla.Rows.Add(n, 120, 80, If(n < 90, 100, 1500), DBNull.Value, 50, DBNull.Value)
+            Next
+            Dim Panel As New Panel With {.Width = 430, .Height = 250}
+            Dim Imagen As New Bitmap(Panel.Width, Panel.Height)
+            Using G As Graphics = Graphics.FromImage(Imagen)
+                Call New ControlStatus(Panel, Tabla).Paint(G, 60)
+            End Using
+            ' IniX 130, Anchura 290, IniY 220, Altura 200: 1500 of 1600 is 187 px up.
+            Dim Y As Integer = 220 - 1500 * 200 \ 1600
+            Assert.True(Enumerable.Range(Y - 3, 7).Any(Function(v) Imagen.GetPixel(130 + 290 - 5, v).ToArgb() = Color.Blue.ToArgb()), "no sprint at the right end")
+        Finally
+            Cerrar(frm)
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' Clicks a tile in its middle as the rider does, with the X server's pointer, and not so
     ''' soon after the last click that the two make a double click.
     ''' </summary>

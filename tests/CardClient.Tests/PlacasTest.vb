@@ -167,8 +167,9 @@ Public Class PlacasTest
     End Sub
 
     ''' <summary>
-    ''' The port dialog lists the ports and shows the last one chosen; Scan picks the port whose
-    ''' board answers the handshake, not the remembered one where nothing answers.
+    ''' The port dialog lists the ports and shows the last one chosen; Scan picks the first port
+    ''' whose board answers the handshake, not the remembered one where nothing answers, and passes
+    ''' over a listed port that cannot be opened.
     ''' </summary>
     <Fact>
     Public Sub DialogoDePuertosRecuerdaYEscanea()
@@ -177,6 +178,10 @@ Public Class PlacasTest
         Dim conPlaca As String = "/dev/ttyUSB" & (Usb + 1)
         Dim placa As List(Of Process) = ArrancarPlaca(PLACA_PWM, 80, 120, Usb + 1)
         placa.Add(Process.Start("socat", "pty,raw,echo=0,link=" & mudo & " pty,raw,echo=0,link=/tmp/board" & Usb))
+        Dim otra As String = "/dev/ttyUSB" & (Usb - 2)
+        placa.AddRange(ArrancarPlaca(PLACA_PWM, 80, 120, Usb - 2))
+        Dim roto As String = "/dev/ttyUSB" & (Usb - 3)
+        IO.File.WriteAllText(roto, "")
         Try
             Assert.True(Esperar(Function() IO.File.Exists(mudo), 5))
             Dim dlg As New FrmScanSerialPorts
@@ -205,7 +210,8 @@ Public Class PlacasTest
             Assert.Equal(DialogResult.OK, dlg.ShowDialog())
             Assert.Contains(conPlaca, lista)
             Assert.Equal(mudo, recordado)
-            Assert.Equal(conPlaca, dlg.Nombre)
+            Dim primera As String = lista.First(Function(p) p = conPlaca Or p = otra)
+            Assert.Equal(primera, dlg.Nombre)
 
             dlg = New FrmScanSerialPorts
             Responder(Of FrmScanSerialPorts)(
@@ -214,8 +220,11 @@ Public Class PlacasTest
                     f.Close()
                 End Sub)
             Assert.Equal(DialogResult.Cancel, dlg.ShowDialog())
-            Assert.Equal(conPlaca, recordado)
+            Assert.Equal(primera, recordado)
+            Dim Escanear As MethodInfo = GetType(FrmScanSerialPorts).GetMethod("Escanear", BindingFlags.NonPublic Or BindingFlags.Instance)
+            Assert.False(Escanear.Invoke(New FrmScanSerialPorts, {roto}))
         Finally
+            IO.File.Delete(roto)
             Parar(placa)
         End Try
     End Sub

@@ -62,7 +62,8 @@ Public Class WingateTest
 
     ''' <summary>
     ''' Set-up with a field that is not a number: "Error en los datos" and the dialog stays open;
-    ''' Cancel leaves the free ride. Abort before the start goes back. A warm-up of 1 minute holds;
+    ''' Cancel leaves the free ride. Abort before the start goes back. A warm-up of 1 minute holds,
+    ''' counted from Iniciar;
     ''' Finish answered No goes on, answered Yes goes back without a CSV.
     ''' </summary>
     <Fact>
@@ -104,6 +105,8 @@ Public Class WingateTest
                                          f.btnOK.PerformClick()
                                      End Sub)
             frm.btnWingate.PerformClick()
+            ' The warm-up counts from Iniciar, not from the set-up dialog.
+            Esperar(Function() False, 3)
             frm.CWingate.btnIniciar.PerformClick()
             Assert.True(Esperar(Function() frm.CWingate.lbEstado.Text = "Calentamiento", 3))
             Esperar(Function() False, 1.5)
