@@ -387,14 +387,24 @@ Public Class FrmUsuario
         Dim Result As DialogResult = DlgOpen.ShowDialog
 
         If Result = Windows.Forms.DialogResult.OK Then
-            ' Files are read and written with Encoding.Default, the system ANSI code page, so
-            ' names round-trip only under the same code page.
-            Dim fichero As New System.IO.StreamReader(DlgOpen.FileName, System.Text.Encoding.Default)
+            Dim Leido As CUsuario
+            ' A file that cannot be read, is empty or damaged gives the error notice and leaves
+            ' UsuarioTmp and the fields as they were.
+            Try
+                ' Files are read and written with Encoding.Default, the system ANSI code page, so
+                ' names round-trip only under the same code page.
+                Dim fichero As New System.IO.StreamReader(DlgOpen.FileName, System.Text.Encoding.Default)
 
-            Dim datos As String = fichero.ReadToEnd()
-            fichero.Close()
+                Dim datos As String = fichero.ReadToEnd()
+                fichero.Close()
+                Leido = JsonConvert.DeserializeObject(Of CUsuario)(datos)
+                If Leido Is Nothing Then Throw New InvalidDataException()
+            Catch ex As Exception
+                General.Notificar("Error en los datos")
+                Return
+            End Try
             ' Replaces UsuarioTmp entirely. General.Usuario is unchanged until Aplicar.
-            UsuarioTmp = JsonConvert.DeserializeObject(Of CUsuario)(datos)
+            UsuarioTmp = Leido
 
             txHrmax.Text = UsuarioTmp.Hrmax
             txFtp.Text = UsuarioTmp.Ftp
@@ -456,9 +466,9 @@ Public Class FrmUsuario
             Return
         End If
 
-        ' From here on General.Bicicleta and BicicletaTmp are the same object, so later edits in
-        ' this form act on the global bike directly.
-        General.Bicicleta = BicicletaTmp
+        ' General.Bicicleta gets a copy, lists included, so later edits in this form do not reach
+        ' the global bike until Aplicar is pressed again.
+        General.Bicicleta = JsonConvert.DeserializeObject(Of CBicicleta)(JsonConvert.SerializeObject(BicicletaTmp))
 
         If General.TipoPlaca <> General.PLACA_WIFI Then
             General.Placa.SetCfgBicicleta(BicicletaTmp.PesoBici, BicicletaTmp.Desarrollo, BicicletaTmp.Platos, BicicletaTmp.Pinones)
@@ -477,11 +487,21 @@ Public Class FrmUsuario
         Dim Result As DialogResult = DlgOpen.ShowDialog
 
         If Result = Windows.Forms.DialogResult.OK Then
-            Dim fichero As New System.IO.StreamReader(DlgOpen.FileName, System.Text.Encoding.Default)
+            Dim Leido As CBicicleta
+            ' A file that cannot be read, is empty or damaged, or has no gear lists gives the error
+            ' notice and leaves BicicletaTmp and the fields as they were.
+            Try
+                Dim fichero As New System.IO.StreamReader(DlgOpen.FileName, System.Text.Encoding.Default)
 
-            Dim datos As String = fichero.ReadToEnd()
-            fichero.Close()
-            BicicletaTmp = JsonConvert.DeserializeObject(Of CBicicleta)(datos)
+                Dim datos As String = fichero.ReadToEnd()
+                fichero.Close()
+                Leido = JsonConvert.DeserializeObject(Of CBicicleta)(datos)
+                If Leido Is Nothing OrElse Leido.Platos Is Nothing OrElse Leido.Pinones Is Nothing Then Throw New InvalidDataException()
+            Catch ex As Exception
+                General.Notificar("Error en los datos")
+                Return
+            End Try
+            BicicletaTmp = Leido
 
             txNombreBici.Text = BicicletaTmp.Nombre
             txPesoBii.Text = BicicletaTmp.PesoBici
@@ -523,11 +543,21 @@ Public Class FrmUsuario
         Dim Result As DialogResult = DlgOpen.ShowDialog
 
         If Result = Windows.Forms.DialogResult.OK Then
-            Dim fichero As New System.IO.StreamReader(DlgOpen.FileName, System.Text.Encoding.Default)
+            Dim Leido As CPista
+            ' A file that cannot be read, is empty or damaged gives the error notice and leaves
+            ' PistaTmp and the fields as they were.
+            Try
+                Dim fichero As New System.IO.StreamReader(DlgOpen.FileName, System.Text.Encoding.Default)
 
-            Dim datos As String = fichero.ReadToEnd()
-            fichero.Close()
-            PistaTmp = JsonConvert.DeserializeObject(Of CPista)(datos)
+                Dim datos As String = fichero.ReadToEnd()
+                fichero.Close()
+                Leido = JsonConvert.DeserializeObject(Of CPista)(datos)
+                If Leido Is Nothing Then Throw New InvalidDataException()
+            Catch ex As Exception
+                General.Notificar("Error en los datos")
+                Return
+            End Try
+            PistaTmp = Leido
 
             txNombrePista.Text = PistaTmp.Nombre
             txPresionAtm.Text = PistaTmp.Presion
@@ -572,7 +602,9 @@ Public Class FrmUsuario
         ' kept or sent. Load already disables the track tab for that board.
         If General.TipoPlaca = General.PLACA_WIFI Then Return
 
-        General.Pista = PistaTmp
+        ' A copy, so values that a later Aplicar or Guardar reads and then rejects stay out of the
+        ' global track.
+        General.Pista = JsonConvert.DeserializeObject(Of CPista)(JsonConvert.SerializeObject(PistaTmp))
         ' Converts the form's units to what the board takes. Pressure goes from millibars to mmHg
         ' (1000 mb gives about 750.06), temperature goes from °C to kelvin (25 gives 298), and the
         ' track factor is scaled by 100 (1.5 gives 150).

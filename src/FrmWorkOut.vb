@@ -180,17 +180,19 @@ Public Class FrmWorkOut
             ' Total time in seconds, e.g. 1 min 30 s gives 90.
             If ElemAct.Minutos * 60 + ElemAct.Segundos <= 0 Then
                 Notificar("Tiempo incorrecto")
+                Return
             End If
 
             ' Only Pendiente may have a value of zero or less; slope is in tenths of a percent, so
             ' 15 means 1.5%.
             If ElemAct.Valor <= 0 And opPendiente.Checked = False Then
                 Notificar("Valor incorrecto")
+                Return
             End If
 
-            ' The grid row index doubles as the TbItems row index, which holds only while the grid
-            ' shows the table in its own row order.
-            IdxRowAct = DtFases.CurrentRow.Index
+            ' The grid row is bound to a DataRowView of its TbItems row, so the index is found
+            ' through it and holds also while the grid is sorted by a column.
+            IdxRowAct = TbItems.Rows.IndexOf(CType(DtFases.CurrentRow.DataBoundItem, DataRowView).Row)
             TbItems.Rows(IdxRowAct)("Min") = ElemAct.Minutos
             TbItems.Rows(IdxRowAct)("Seg") = ElemAct.Segundos
             TbItems.Rows(IdxRowAct)("Valor") = ElemAct.Valor
@@ -230,7 +232,7 @@ Public Class FrmWorkOut
             Notificar("No hay ninguna fase seleccionada")
             Return
         End If
-        TbItems.Rows.RemoveAt(DtFases.CurrentRow.Index)
+        TbItems.Rows.Remove(CType(DtFases.CurrentRow.DataBoundItem, DataRowView).Row)
     End Sub
 
     Private Sub btnSubir_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSubir.Click
@@ -325,17 +327,27 @@ Public Class FrmWorkOut
         Dim Str As String
         Dim Rdr As IO.TextReader
         Dim R As DataRow
+        Dim Leido As CPruebaWorkOut
 
         DlgOpen.DefaultExt = "crdwo"
         DlgOpen.Filter = "cardgirus workout|*.crdwo"
         If DlgOpen.ShowDialog() <> System.Windows.Forms.DialogResult.OK Then Return
-        Rdr = New IO.StreamReader(DlgOpen.FileName, System.Text.Encoding.Default)
-        Str = Rdr.ReadToEnd
-        Rdr.Close()
+        ' A file that cannot be read, is empty or damaged, or has no phase list gives the error
+        ' notice and leaves the session, the table and Nombre as they were.
+        Try
+            Rdr = New IO.StreamReader(DlgOpen.FileName, System.Text.Encoding.Default)
+            Str = Rdr.ReadToEnd
+            Rdr.Close()
+            Leido = Newtonsoft.Json.JsonConvert.DeserializeObject(Of CPruebaWorkOut)(Str)
+            If Leido Is Nothing OrElse Leido.ItemsT Is Nothing Then Throw New IO.InvalidDataException()
+        Catch ex As Exception
+            Notificar("Error en los datos")
+            Return
+        End Try
         Nombre = DlgOpen.FileName
         ' The whole session is replaced by the file contents, and the table is cleared and
         ' refilled from it in file order.
-        WOut = Newtonsoft.Json.JsonConvert.DeserializeObject(Of CPruebaWorkOut)(Str)
+        WOut = Leido
         TbItems.Rows.Clear()
 
         For Each Elem As CPruebaWorkOutItemT In WOut.ItemsT

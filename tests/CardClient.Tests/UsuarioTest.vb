@@ -293,7 +293,8 @@ Public Class UsuarioTest
     ''' <summary>
     ''' The gear rules: chainrings of 22 to 60 teeth and at most 3, sprockets of 11 to 42 and at
     ''' most 11, no duplicates, a number typed that is not one, and a bike without chainrings that
-    ''' can be neither applied nor saved; the board keeps its bike until a good one is applied.
+    ''' can be neither applied nor saved; the board keeps its bike until a good one is applied, and
+    ''' the program keeps it when the chainrings are deleted after it and the dialog is closed.
     ''' </summary>
     <Fact>
     Public Sub PlatosYPiñonesSeComprueban()
@@ -344,11 +345,13 @@ Public Class UsuarioTest
 
                     Assert.Equal("", Numero(f.PlatoAñadir, "36"))
                     Assert.Equal("", Aviso(f.btnAplicarBicicleta))
+                    Assert.Equal("", Aviso(f.PlatoBorrar))
                     f.Close()
                 End Sub)
             Assert.Equal(0, Pendientes())
             Dim bici As KBicicleta = Driver(Of KBicicleta)("Bicicleta")
             Assert.Equal("36", String.Join(",", bici.platos))
+            Assert.Equal("36", String.Join(",", Leer(Of CBicicleta)("BiciDefault.cfg").Platos))
             Assert.Equal("11,13,14,15,17,19,20,21,23,25,42", String.Join(",", bici.piñones))
         Finally
             Terminar(frm)
@@ -357,8 +360,8 @@ Public Class UsuarioTest
 
     ''' <summary>
     ''' The fields: an empty or non-numeric rider, bike or track field, and each track range (just
-    ''' outside gives its message, the board and the program keep the track they had; both limits
-    ''' are taken and reach the board).
+    ''' outside gives its message, the board and the program keep the track they had, also after a
+    ''' track was applied; both limits are taken and reach the board).
     ''' </summary>
     <Fact>
     Public Sub CamposVaciosNoNumericosYFueraDeRango()
@@ -417,6 +420,9 @@ Public Class UsuarioTest
                     Assert.Equal("", Aviso(f.btnAplicarPista))
                     p = Driver(Of KPista)("Pista")
                     Assert.Equal({825.0, 323.0, 300.0, 50.0, 20.0}, {p.presion, p.temperatura, p.coefPista, p.velAire, p.factorPID})
+                    f.txTemperatura.Text = "51"
+                    Assert.Equal("Temperatura entre -10ºC y 50ºC", Aviso(f.btnAplicarPista))
+                    Assert.Equal(50, General.Pista.Temperatura)
                     f.Close()
                 End Sub)
         Finally

@@ -82,8 +82,9 @@ Public Class WorkOutTest
 
     ''' <summary>
     ''' The editor's checks: text that is no whole number, a phase of no time, a power of 0 (a slope of
-    ''' 0 or below is fine), the minus buttons stopping at 0, Subir and Bajar only where there is a row
-    ''' to swap with; Cancelar leaves free mode as it was.
+    ''' 0 or below is fine), each refused edit leaving the phase as it was, the minus buttons stopping
+    ''' at 0, Subir and Bajar only where there is a row to swap with; Cancelar leaves free mode as it
+    ''' was.
     ''' </summary>
     <Fact>
     Public Sub EditorCompruebaLasFases()
@@ -107,6 +108,7 @@ Public Class WorkOutTest
                     f.btnModificar.PerformClick()
                     Poner(f, 5, f.opPotencia, 0)
                     f.btnModificar.PerformClick()
+                    pasos.Add(avisos.Count & " " & Fases(f))
                     Poner(f, 5, f.opPendiente, 0)
                     f.btnModificar.PerformClick()
                     Poner(f, 5, f.opPendiente, -20)
@@ -131,6 +133,7 @@ Public Class WorkOutTest
             Assert.Null(FalloRespuesta)
             Assert.Equal({"Error en los datos", "Tiempo incorrecto", "Valor incorrecto"}, avisos)
             Assert.Equal({"1 0:0 Potencia 0",
+                          "3 0:0 Potencia 0",
                           "3 0:5 Pendiente -20",
                           "1 0",
                           "False False",
@@ -139,6 +142,55 @@ Public Class WorkOutTest
                           "0:5 Pendiente -20|0:0 Potencia 0"}, pasos)
             Assert.True(frm.CLibre.Visible)
             Assert.False(frm.CWorkout.Visible)
+            Assert.Equal(0, Pendientes())
+        Finally
+            Cerrar(frm)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' The grid sorted by a column: Modificar and Borrar act on the phase selected in the grid; an
+    ''' empty or damaged file to load gives the error notice and leaves the phases and the file name.
+    ''' </summary>
+    <Fact>
+    Public Sub EditorOrdenadoYArchivoMalo()
+        Dim frm As FrmLibre = ArrancarDemo()
+        Try
+            Dim avisos As New List(Of String)
+            For i = 1 To 2
+                Responder(Of FrmNotificar)(Sub(n)
+                                               avisos.Add(n.lbPregunta.Text)
+                                               n.btnSi.PerformClick()
+                                           End Sub)
+            Next
+            Dim pasos As New List(Of String)
+            ResponderLuego(Of FrmWorkOut)(
+                Sub(f)
+                    Poner(f, 5, f.opPotencia, 100)
+                    f.btnModificar.PerformClick()
+                    f.btnNuevo.PerformClick()
+                    Poner(f, 10, f.opPotencia, 200)
+                    f.btnModificar.PerformClick()
+                    f.DtFases.Sort(f.DtFases.Columns("Valor"), ComponentModel.ListSortDirection.Descending)
+                    f.DtFases.CurrentCell = f.DtFases.Rows(0).Cells(0)
+                    Poner(f, 10, f.opPotencia, 250)
+                    f.btnModificar.PerformClick()
+                    pasos.Add(Fases(f))
+                    f.DtFases.CurrentCell = f.DtFases.Rows(1).Cells(0)
+                    f.btnBorrar.PerformClick()
+                    pasos.Add(Fases(f))
+                    For Each texto In {"", "hola"}
+                        File.WriteAllText("malo.crdwo", texto)
+                        ResponderArchivo(Path.GetFullPath("malo.crdwo"))
+                        f.btnCargar.PerformClick()
+                    Next
+                    pasos.Add(Fases(f) & " " & (f.Nombre Is Nothing))
+                    f.btnCancelar.PerformClick()
+                End Sub)
+            frm.btnWorkOut.PerformClick()
+            Assert.Null(FalloRespuesta)
+            Assert.Equal({"0:5 Potencia 100|0:10 Potencia 250", "0:10 Potencia 250", "0:10 Potencia 250 True"}, pasos)
+            Assert.Equal({"Error en los datos", "Error en los datos"}, avisos)
             Assert.Equal(0, Pendientes())
         Finally
             Cerrar(frm)
