@@ -444,9 +444,9 @@ Public Class FrmUsuario
             Return
         End If
 
-        ' General.Usuario now shares the UsuarioTmp instance. Loading a file replaces UsuarioTmp
-        ' with a new object and breaks that link.
-        General.Usuario = UsuarioTmp
+        ' General.Usuario gets a copy, so values that a later Aplicar or Guardar reads and then
+        ' rejects stay out of the global rider.
+        General.Usuario = JsonConvert.DeserializeObject(Of CUsuario)(JsonConvert.SerializeObject(UsuarioTmp))
 
         If General.TipoPlaca <> General.PLACA_WIFI Then
             General.Placa.SetCfgUsuario(UsuarioTmp.Peso, UsuarioTmp.Altura)
