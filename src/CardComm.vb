@@ -79,17 +79,20 @@ Public Class CardComm : Implements ICardComm
     Private ErrorComunicacion As Boolean = False
 
     ''' <summary>
-    ''' Does nothing while connected. A failure only sets ErrorComunicacion, and the loop calls
-    ''' this again on its next cycle.
+    ''' Does nothing while connected. The socket of the previous attempt or of the dropped
+    ''' connection is closed first. A failure sets ErrorComunicacion and a success clears it; the
+    ''' loop calls this again on its next cycle.
     ''' </summary>
     Private Sub Conectar()
         If Conectado Then Exit Sub
         Try
+            Sck.Close()
             Sck = New Socket(AddressFamily.InterNetwork, SocketType.Stream, ProtocolType.IP)
             ' Uses the first address the host name resolves to.
             Dim Ep As EndPoint = New IPEndPoint(Dns.Resolve(IP).AddressList(0), Puerto)
             Sck.Connect(Ep)
             Conectado = True
+            ErrorComunicacion = False
         Catch ex As Exception
             ErrorComunicacion = True
         End Try
@@ -99,22 +102,27 @@ Public Class CardComm : Implements ICardComm
         ' Exposed through ICardComm.Iniciada once the thread is running.
         Iniciada = True
         While mTerminar = False
-            If Me.picPintar IsNot Nothing Then
-                ' Toggles between red and black on every cycle as a visible sign that polling
-                ' is running.
-                Me.picPintar.BackColor = IIf(Me.picPintar.BackColor = Color.Red, Color.Black, Color.Red)
-            End If
-
             Try
+                If Me.picPintar IsNot Nothing Then
+                    ' Toggles between red and black on every cycle, on the UI thread, as a
+                    ' visible sign that polling is running.
+                    Me.picPintar.BeginInvoke(New MethodInvoker(Sub() Me.picPintar.BackColor = IIf(Me.picPintar.BackColor = Color.Red, Color.Black, Color.Red)))
+                End If
+
                 Conectar()
 
                 Dim data(10000) As Byte
                 Sck.Send(System.Text.Encoding.ASCII.GetBytes("STATUS"))
-                ' Gives the controller time to answer before a single Receive reads up to
-                ' 10000 bytes.
+                ' Gives the controller time to answer, then reads until the reply's braces
+                ' balance, so that a late reply or one in several segments is read whole. A
+                ' closed connection reads 0 bytes and throws.
                 Threading.Thread.Sleep(TEsperar)
-                Sck.Receive(data, 10000, SocketFlags.None)
-                Dim st As String = System.Text.Encoding.ASCII.GetString(data)
+                Dim st As String = ""
+                Do
+                    Dim n As Integer = Sck.Receive(data, 10000, SocketFlags.None)
+                    If n = 0 Then Throw New SocketException(CInt(SocketError.ConnectionReset))
+                    st &= System.Text.Encoding.ASCII.GetString(data, 0, n)
+                Loop Until st.Count(Function(c) c = "{"c) = st.Count(Function(c) c = "}"c)
 
 
                 status = JsonConvert.DeserializeObject(Of CStatus)(st)
@@ -141,8 +149,13 @@ Public Class CardComm : Implements ICardComm
                 Sck.Send(System.Text.Encoding.ASCII.GetBytes("REGISTRO:" + Str(TLast)))
                 System.Threading.Thread.Sleep(TEsperar)
                 Dim data3(10000) As Byte
-                Sck.Receive(data3, 10000, SocketFlags.None)
-                st = System.Text.Encoding.ASCII.GetString(data3)
+                ' Read whole, as the STATUS reply.
+                st = ""
+                Do
+                    Dim n As Integer = Sck.Receive(data3, 10000, SocketFlags.None)
+                    If n = 0 Then Throw New SocketException(CInt(SocketError.ConnectionReset))
+                    st &= System.Text.Encoding.ASCII.GetString(data3, 0, n)
+                Loop Until st.Count(Function(c) c = "{"c) = st.Count(Function(c) c = "}"c)
                 Dim reg As CRegistro = JsonConvert.DeserializeObject(Of CRegistro)(st)
                 If reg IsNot Nothing Then
                     If reg.reg.Count <> 0 Then
@@ -167,6 +180,9 @@ Public Class CardComm : Implements ICardComm
                     st = System.Text.Encoding.ASCII.GetString(data2)
                 Next
             Catch ex As Exception
+                ' A dropped connection, or any other failed exchange, is connected again by
+                ' Conectar on the next cycle.
+                Conectado = False
             End Try
             ' One cycle lasts about 50 ms plus one TEsperar per exchange.
             Threading.Thread.Sleep(50)
