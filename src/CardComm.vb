@@ -163,14 +163,18 @@ Public Class CardComm : Implements ICardComm
                     End If
                     TLast = reg.tLast
                     regActual.tLast = TLast
-                    regActual.reg.AddRange(reg.reg)
+                    SyncLock regActual.reg
+                        regActual.reg.AddRange(reg.reg)
+                    End SyncLock
                 End If
 
                 ' Copy the queue and clear it before sending. Commands queued while this loop
                 ' runs wait for the next cycle. Each reply is read and then discarded.
                 Dim pend As New List(Of String)
-                pend.AddRange(Pendientes)
-                Pendientes.Clear()
+                SyncLock Pendientes
+                    pend.AddRange(Pendientes)
+                    Pendientes.Clear()
+                End SyncLock
                 For Each p As String In pend
                     Conectar()
                     Sck.Send(System.Text.Encoding.ASCII.GetBytes(p))
@@ -203,13 +207,17 @@ Public Class CardComm : Implements ICardComm
         r.reg = New List(Of CMedida)
         If regActual Is Nothing Then Return r
         r.tLast = regActual.tLast
-        r.reg.AddRange(regActual.reg)
-        regActual.reg.Clear()
+        SyncLock regActual.reg
+            r.reg.AddRange(regActual.reg)
+            regActual.reg.Clear()
+        End SyncLock
         Return r
     End Function
 
     Public Sub Reset() Implements ICardComm.Reset
-        Pendientes.Add("RESET")
+        SyncLock Pendientes
+            Pendientes.Add("RESET")
+        End SyncLock
 
     End Sub
 
@@ -229,89 +237,137 @@ Public Class CardComm : Implements ICardComm
             If sPi <> "" Then sPi += ","
             sPi &= p
         Next
-        Pendientes.Add("CFGUSER:" & Peso & ":" & Altura & ":" & Edad & ":" & Sexo & ":" & Umbral & ":" & Str(Diametro) & ":" & PesoBici & ":" & sPl & ":" & sPi)
+        SyncLock Pendientes
+            Pendientes.Add("CFGUSER:" & Peso & ":" & Altura & ":" & Edad & ":" & Sexo & ":" & Umbral & ":" & Str(Diametro) & ":" & PesoBici & ":" & sPl & ":" & sPi)
+        End SyncLock
     End Sub
 
     Public Sub SetPwm(pwm As Integer) Implements ICardComm.SetPwm
-        Pendientes.Add("PWM:" & pwm)
+        SyncLock Pendientes
+            Pendientes.Add("PWM:" & pwm)
+        End SyncLock
     End Sub
 
     Public Sub SetPot(Potencia As Integer) Implements ICardComm.SetPot
-        Pendientes.Add("CPOT+:" & Potencia)
+        SyncLock Pendientes
+            Pendientes.Add("CPOT+:" & Potencia)
+        End SyncLock
     End Sub
 
     Public Sub SetMag(Mag As Integer) Implements ICardComm.SetMag
-        Pendientes.Add("MAG:" & Mag)
+        SyncLock Pendientes
+            Pendientes.Add("MAG:" & Mag)
+        End SyncLock
     End Sub
 
     ''' <summary>
     ''' Sends the same message as IncPotencia.
     ''' </summary>
     Public Sub SetModoPotencia() Implements ICardComm.SetModoPotencia
-        Pendientes.Add("CPOT+:0")
+        SyncLock Pendientes
+            Pendientes.Add("CPOT+:0")
+        End SyncLock
     End Sub
     Public Sub IncPotencia() Implements ICardComm.IncPotencia
-        Pendientes.Add("CPOT+:0")
+        SyncLock Pendientes
+            Pendientes.Add("CPOT+:0")
+        End SyncLock
     End Sub
     Public Sub DecPotencia() Implements ICardComm.DecPotencia
-        Pendientes.Add("CPOT-:0")
+        SyncLock Pendientes
+            Pendientes.Add("CPOT-:0")
+        End SyncLock
     End Sub
     Public Sub IncIncPotencia() Implements ICardComm.IncIncPotencia
-        Pendientes.Add("CINCPOT+")
+        SyncLock Pendientes
+            Pendientes.Add("CINCPOT+")
+        End SyncLock
     End Sub
     Public Sub DecIncPotencia() Implements ICardComm.DecIncPotencia
-        Pendientes.Add("CINCPOT-")
+        SyncLock Pendientes
+            Pendientes.Add("CINCPOT-")
+        End SyncLock
     End Sub
 
     Public Sub SetPar(Par As Double) Implements ICardComm.SetPar
-        Pendientes.Add("PAR:" + Str(Par))
+        SyncLock Pendientes
+            Pendientes.Add("PAR:" + Str(Par))
+        End SyncLock
     End Sub
     ''' <summary>
     ''' Sends the same message as IncPar.
     ''' </summary>
     Public Sub SetModoPar() Implements ICardComm.SetModoPar
-        Pendientes.Add("CPAR+:0")
+        SyncLock Pendientes
+            Pendientes.Add("CPAR+:0")
+        End SyncLock
     End Sub
     Public Sub IncPar() Implements ICardComm.IncPar
-        Pendientes.Add("CPAR+:0")
+        SyncLock Pendientes
+            Pendientes.Add("CPAR+:0")
+        End SyncLock
     End Sub
     Public Sub DecPar() Implements ICardComm.DecPar
-        Pendientes.Add("CPAR-:0")
+        SyncLock Pendientes
+            Pendientes.Add("CPAR-:0")
+        End SyncLock
     End Sub
     Public Sub IncIncPar() Implements ICardComm.IncIncPar
-        Pendientes.Add("CINCPAR+")
+        SyncLock Pendientes
+            Pendientes.Add("CINCPAR+")
+        End SyncLock
     End Sub
     Public Sub DecIncPar() Implements ICardComm.DecIncPar
-        Pendientes.Add("CINCPAR-")
+        SyncLock Pendientes
+            Pendientes.Add("CINCPAR-")
+        End SyncLock
     End Sub
 
     Public Sub SetPendiente(Pendiente As Double) Implements ICardComm.SetPendiente
-        Pendientes.Add("PEN:" + Str(Pendiente))
+        SyncLock Pendientes
+            Pendientes.Add("PEN:" + Str(Pendiente))
+        End SyncLock
     End Sub
     Public Sub IncPendiente() Implements ICardComm.IncPendiente
-        Pendientes.Add("CPEND+")
+        SyncLock Pendientes
+            Pendientes.Add("CPEND+")
+        End SyncLock
     End Sub
     Public Sub DecPendiente() Implements ICardComm.DecPendiente
-        Pendientes.Add("CPEND-")
+        SyncLock Pendientes
+            Pendientes.Add("CPEND-")
+        End SyncLock
     End Sub
     Public Sub IncIncPendiente() Implements ICardComm.IncIncPendiente
-        Pendientes.Add("CINCPEND+")
+        SyncLock Pendientes
+            Pendientes.Add("CINCPEND+")
+        End SyncLock
     End Sub
     Public Sub DecIncPendiente() Implements ICardComm.DecIncPendiente
-        Pendientes.Add("CINCPEND-")
+        SyncLock Pendientes
+            Pendientes.Add("CINCPEND-")
+        End SyncLock
     End Sub
 
     Public Sub PlatoMas() Implements ICardComm.PlatoMas
-        Pendientes.Add("PLATO+")
+        SyncLock Pendientes
+            Pendientes.Add("PLATO+")
+        End SyncLock
     End Sub
     Public Sub PlatoMenos() Implements ICardComm.PlatoMenos
-        Pendientes.Add("PLATO-")
+        SyncLock Pendientes
+            Pendientes.Add("PLATO-")
+        End SyncLock
     End Sub
     Public Sub PiñonMas() Implements ICardComm.PiñonMas
-        Pendientes.Add("PINON+")
+        SyncLock Pendientes
+            Pendientes.Add("PINON+")
+        End SyncLock
     End Sub
     Public Sub PiñonMenos() Implements ICardComm.PiñonMenos
-        Pendientes.Add("PINON-")
+        SyncLock Pendientes
+            Pendientes.Add("PINON-")
+        End SyncLock
     End Sub
 
     Public Sub SetCfgUsuario(Peso As Integer, Altura As Integer) Implements ICardComm.SetCfgUsuario
