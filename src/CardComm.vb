@@ -79,17 +79,20 @@ Public Class CardComm : Implements ICardComm
     Private ErrorComunicacion As Boolean = False
 
     ''' <summary>
-    ''' Does nothing while connected. A failure only sets ErrorComunicacion, and the loop calls
-    ''' this again on its next cycle.
+    ''' Does nothing while connected. The socket of the previous attempt or of the dropped
+    ''' connection is closed first. A failure sets ErrorComunicacion and a success clears it; the
+    ''' loop calls this again on its next cycle.
     ''' </summary>
     Private Sub Conectar()
         If Conectado Then Exit Sub
         Try
+            Sck.Close()
             Sck = New Socket(AddressFamily.InterNetwork, SocketType.Stream, ProtocolType.IP)
             ' Uses the first address the host name resolves to.
             Dim Ep As EndPoint = New IPEndPoint(Dns.Resolve(IP).AddressList(0), Puerto)
             Sck.Connect(Ep)
             Conectado = True
+            ErrorComunicacion = False
         Catch ex As Exception
             ErrorComunicacion = True
         End Try
@@ -99,22 +102,27 @@ Public Class CardComm : Implements ICardComm
         ' Exposed through ICardComm.Iniciada once the thread is running.
         Iniciada = True
         While mTerminar = False
-            If Me.picPintar IsNot Nothing Then
-                ' Toggles between red and black on every cycle as a visible sign that polling
-                ' is running.
-                Me.picPintar.BackColor = IIf(Me.picPintar.BackColor = Color.Red, Color.Black, Color.Red)
-            End If
-
             Try
+                If Me.picPintar IsNot Nothing Then
+                    ' Toggles between red and black on every cycle, on the UI thread, as a
+                    ' visible sign that polling is running.
+                    Me.picPintar.BeginInvoke(New MethodInvoker(Sub() Me.picPintar.BackColor = IIf(Me.picPintar.BackColor = Color.Red, Color.Black, Color.Red)))
+                End If
+
                 Conectar()
 
                 Dim data(10000) As Byte
                 Sck.Send(System.Text.Encoding.ASCII.GetBytes("STATUS"))
-                ' Gives the controller time to answer before a single Receive reads up to
-                ' 10000 bytes.
+                ' Gives the controller time to answer, then reads until the reply's braces
+                ' balance, so that a late reply or one in several segments is read whole. A
+                ' closed connection reads 0 bytes and throws.
                 Threading.Thread.Sleep(TEsperar)
-                Sck.Receive(data, 10000, SocketFlags.None)
-                Dim st As String = System.Text.Encoding.ASCII.GetString(data)
+                Dim st As String = ""
+                Do
+                    Dim n As Integer = Sck.Receive(data, 10000, SocketFlags.None)
+                    If n = 0 Then Throw New SocketException(CInt(SocketError.ConnectionReset))
+                    st &= System.Text.Encoding.ASCII.GetString(data, 0, n)
+                Loop Until st.Count(Function(c) c = "{"c) = st.Count(Function(c) c = "}"c)
 
 
                 status = JsonConvert.DeserializeObject(Of CStatus)(st)
@@ -141,8 +149,13 @@ Public Class CardComm : Implements ICardComm
                 Sck.Send(System.Text.Encoding.ASCII.GetBytes("REGISTRO:" + Str(TLast)))
                 System.Threading.Thread.Sleep(TEsperar)
                 Dim data3(10000) As Byte
-                Sck.Receive(data3, 10000, SocketFlags.None)
-                st = System.Text.Encoding.ASCII.GetString(data3)
+                ' Read whole, as the STATUS reply.
+                st = ""
+                Do
+                    Dim n As Integer = Sck.Receive(data3, 10000, SocketFlags.None)
+                    If n = 0 Then Throw New SocketException(CInt(SocketError.ConnectionReset))
+                    st &= System.Text.Encoding.ASCII.GetString(data3, 0, n)
+                Loop Until st.Count(Function(c) c = "{"c) = st.Count(Function(c) c = "}"c)
                 Dim reg As CRegistro = JsonConvert.DeserializeObject(Of CRegistro)(st)
                 If reg IsNot Nothing Then
                     If reg.reg.Count <> 0 Then
@@ -150,14 +163,18 @@ Public Class CardComm : Implements ICardComm
                     End If
                     TLast = reg.tLast
                     regActual.tLast = TLast
-                    regActual.reg.AddRange(reg.reg)
+                    SyncLock regActual.reg
+                        regActual.reg.AddRange(reg.reg)
+                    End SyncLock
                 End If
 
                 ' Copy the queue and clear it before sending. Commands queued while this loop
                 ' runs wait for the next cycle. Each reply is read and then discarded.
                 Dim pend As New List(Of String)
-                pend.AddRange(Pendientes)
-                Pendientes.Clear()
+                SyncLock Pendientes
+                    pend.AddRange(Pendientes)
+                    Pendientes.Clear()
+                End SyncLock
                 For Each p As String In pend
                     Conectar()
                     Sck.Send(System.Text.Encoding.ASCII.GetBytes(p))
@@ -167,6 +184,9 @@ Public Class CardComm : Implements ICardComm
                     st = System.Text.Encoding.ASCII.GetString(data2)
                 Next
             Catch ex As Exception
+                ' A dropped connection, or any other failed exchange, is connected again by
+                ' Conectar on the next cycle.
+                Conectado = False
             End Try
             ' One cycle lasts about 50 ms plus one TEsperar per exchange.
             Threading.Thread.Sleep(50)
@@ -187,13 +207,17 @@ Public Class CardComm : Implements ICardComm
         r.reg = New List(Of CMedida)
         If regActual Is Nothing Then Return r
         r.tLast = regActual.tLast
-        r.reg.AddRange(regActual.reg)
-        regActual.reg.Clear()
+        SyncLock regActual.reg
+            r.reg.AddRange(regActual.reg)
+            regActual.reg.Clear()
+        End SyncLock
         Return r
     End Function
 
     Public Sub Reset() Implements ICardComm.Reset
-        Pendientes.Add("RESET")
+        SyncLock Pendientes
+            Pendientes.Add("RESET")
+        End SyncLock
 
     End Sub
 
@@ -213,89 +237,137 @@ Public Class CardComm : Implements ICardComm
             If sPi <> "" Then sPi += ","
             sPi &= p
         Next
-        Pendientes.Add("CFGUSER:" & Peso & ":" & Altura & ":" & Edad & ":" & Sexo & ":" & Umbral & ":" & Str(Diametro) & ":" & PesoBici & ":" & sPl & ":" & sPi)
+        SyncLock Pendientes
+            Pendientes.Add("CFGUSER:" & Peso & ":" & Altura & ":" & Edad & ":" & Sexo & ":" & Umbral & ":" & Str(Diametro) & ":" & PesoBici & ":" & sPl & ":" & sPi)
+        End SyncLock
     End Sub
 
     Public Sub SetPwm(pwm As Integer) Implements ICardComm.SetPwm
-        Pendientes.Add("PWM:" & pwm)
+        SyncLock Pendientes
+            Pendientes.Add("PWM:" & pwm)
+        End SyncLock
     End Sub
 
     Public Sub SetPot(Potencia As Integer) Implements ICardComm.SetPot
-        Pendientes.Add("CPOT+:" & Potencia)
+        SyncLock Pendientes
+            Pendientes.Add("CPOT+:" & Potencia)
+        End SyncLock
     End Sub
 
     Public Sub SetMag(Mag As Integer) Implements ICardComm.SetMag
-        Pendientes.Add("MAG:" & Mag)
+        SyncLock Pendientes
+            Pendientes.Add("MAG:" & Mag)
+        End SyncLock
     End Sub
 
     ''' <summary>
     ''' Sends the same message as IncPotencia.
     ''' </summary>
     Public Sub SetModoPotencia() Implements ICardComm.SetModoPotencia
-        Pendientes.Add("CPOT+:0")
+        SyncLock Pendientes
+            Pendientes.Add("CPOT+:0")
+        End SyncLock
     End Sub
     Public Sub IncPotencia() Implements ICardComm.IncPotencia
-        Pendientes.Add("CPOT+:0")
+        SyncLock Pendientes
+            Pendientes.Add("CPOT+:0")
+        End SyncLock
     End Sub
     Public Sub DecPotencia() Implements ICardComm.DecPotencia
-        Pendientes.Add("CPOT-:0")
+        SyncLock Pendientes
+            Pendientes.Add("CPOT-:0")
+        End SyncLock
     End Sub
     Public Sub IncIncPotencia() Implements ICardComm.IncIncPotencia
-        Pendientes.Add("CINCPOT+")
+        SyncLock Pendientes
+            Pendientes.Add("CINCPOT+")
+        End SyncLock
     End Sub
     Public Sub DecIncPotencia() Implements ICardComm.DecIncPotencia
-        Pendientes.Add("CINCPOT-")
+        SyncLock Pendientes
+            Pendientes.Add("CINCPOT-")
+        End SyncLock
     End Sub
 
     Public Sub SetPar(Par As Double) Implements ICardComm.SetPar
-        Pendientes.Add("PAR:" + Str(Par))
+        SyncLock Pendientes
+            Pendientes.Add("PAR:" + Str(Par))
+        End SyncLock
     End Sub
     ''' <summary>
     ''' Sends the same message as IncPar.
     ''' </summary>
     Public Sub SetModoPar() Implements ICardComm.SetModoPar
-        Pendientes.Add("CPAR+:0")
+        SyncLock Pendientes
+            Pendientes.Add("CPAR+:0")
+        End SyncLock
     End Sub
     Public Sub IncPar() Implements ICardComm.IncPar
-        Pendientes.Add("CPAR+:0")
+        SyncLock Pendientes
+            Pendientes.Add("CPAR+:0")
+        End SyncLock
     End Sub
     Public Sub DecPar() Implements ICardComm.DecPar
-        Pendientes.Add("CPAR-:0")
+        SyncLock Pendientes
+            Pendientes.Add("CPAR-:0")
+        End SyncLock
     End Sub
     Public Sub IncIncPar() Implements ICardComm.IncIncPar
-        Pendientes.Add("CINCPAR+")
+        SyncLock Pendientes
+            Pendientes.Add("CINCPAR+")
+        End SyncLock
     End Sub
     Public Sub DecIncPar() Implements ICardComm.DecIncPar
-        Pendientes.Add("CINCPAR-")
+        SyncLock Pendientes
+            Pendientes.Add("CINCPAR-")
+        End SyncLock
     End Sub
 
     Public Sub SetPendiente(Pendiente As Double) Implements ICardComm.SetPendiente
-        Pendientes.Add("PEN:" + Str(Pendiente))
+        SyncLock Pendientes
+            Pendientes.Add("PEN:" + Str(Pendiente))
+        End SyncLock
     End Sub
     Public Sub IncPendiente() Implements ICardComm.IncPendiente
-        Pendientes.Add("CPEND+")
+        SyncLock Pendientes
+            Pendientes.Add("CPEND+")
+        End SyncLock
     End Sub
     Public Sub DecPendiente() Implements ICardComm.DecPendiente
-        Pendientes.Add("CPEND-")
+        SyncLock Pendientes
+            Pendientes.Add("CPEND-")
+        End SyncLock
     End Sub
     Public Sub IncIncPendiente() Implements ICardComm.IncIncPendiente
-        Pendientes.Add("CINCPEND+")
+        SyncLock Pendientes
+            Pendientes.Add("CINCPEND+")
+        End SyncLock
     End Sub
     Public Sub DecIncPendiente() Implements ICardComm.DecIncPendiente
-        Pendientes.Add("CINCPEND-")
+        SyncLock Pendientes
+            Pendientes.Add("CINCPEND-")
+        End SyncLock
     End Sub
 
     Public Sub PlatoMas() Implements ICardComm.PlatoMas
-        Pendientes.Add("PLATO+")
+        SyncLock Pendientes
+            Pendientes.Add("PLATO+")
+        End SyncLock
     End Sub
     Public Sub PlatoMenos() Implements ICardComm.PlatoMenos
-        Pendientes.Add("PLATO-")
+        SyncLock Pendientes
+            Pendientes.Add("PLATO-")
+        End SyncLock
     End Sub
     Public Sub PiñonMas() Implements ICardComm.PiñonMas
-        Pendientes.Add("PINON+")
+        SyncLock Pendientes
+            Pendientes.Add("PINON+")
+        End SyncLock
     End Sub
     Public Sub PiñonMenos() Implements ICardComm.PiñonMenos
-        Pendientes.Add("PINON-")
+        SyncLock Pendientes
+            Pendientes.Add("PINON-")
+        End SyncLock
     End Sub
 
     Public Sub SetCfgUsuario(Peso As Integer, Altura As Integer) Implements ICardComm.SetCfgUsuario
