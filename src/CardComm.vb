@@ -171,10 +171,8 @@ Public Class CardComm : Implements ICardComm
                 ' Copy the queue and clear it before sending. Commands queued while this loop
                 ' runs wait for the next cycle. Each reply is read and then discarded.
                 Dim pend As New List(Of String)
-                SyncLock Pendientes
-                    pend.AddRange(Pendientes)
-                    Pendientes.Clear()
-                End SyncLock
+                pend.AddRange(Pendientes)
+                Pendientes.Clear()
                 For Each p As String In pend
                     Conectar()
                     Sck.Send(System.Text.Encoding.ASCII.GetBytes(p))
@@ -215,9 +213,7 @@ Public Class CardComm : Implements ICardComm
     End Function
 
     Public Sub Reset() Implements ICardComm.Reset
-        SyncLock Pendientes
-            Pendientes.Add("RESET")
-        End SyncLock
+        Pendientes.Add("RESET")
 
     End Sub
 
@@ -237,137 +233,89 @@ Public Class CardComm : Implements ICardComm
             If sPi <> "" Then sPi += ","
             sPi &= p
         Next
-        SyncLock Pendientes
-            Pendientes.Add("CFGUSER:" & Peso & ":" & Altura & ":" & Edad & ":" & Sexo & ":" & Umbral & ":" & Str(Diametro) & ":" & PesoBici & ":" & sPl & ":" & sPi)
-        End SyncLock
+        Pendientes.Add("CFGUSER:" & Peso & ":" & Altura & ":" & Edad & ":" & Sexo & ":" & Umbral & ":" & Str(Diametro) & ":" & PesoBici & ":" & sPl & ":" & sPi)
     End Sub
 
     Public Sub SetPwm(pwm As Integer) Implements ICardComm.SetPwm
-        SyncLock Pendientes
-            Pendientes.Add("PWM:" & pwm)
-        End SyncLock
+        Pendientes.Add("PWM:" & pwm)
     End Sub
 
     Public Sub SetPot(Potencia As Integer) Implements ICardComm.SetPot
-        SyncLock Pendientes
-            Pendientes.Add("CPOT+:" & Potencia)
-        End SyncLock
+        Pendientes.Add("CPOT+:" & Potencia)
     End Sub
 
     Public Sub SetMag(Mag As Integer) Implements ICardComm.SetMag
-        SyncLock Pendientes
-            Pendientes.Add("MAG:" & Mag)
-        End SyncLock
+        Pendientes.Add("MAG:" & Mag)
     End Sub
 
     ''' <summary>
     ''' Sends the same message as IncPotencia.
     ''' </summary>
     Public Sub SetModoPotencia() Implements ICardComm.SetModoPotencia
-        SyncLock Pendientes
-            Pendientes.Add("CPOT+:0")
-        End SyncLock
+        Pendientes.Add("CPOT+:0")
     End Sub
     Public Sub IncPotencia() Implements ICardComm.IncPotencia
-        SyncLock Pendientes
-            Pendientes.Add("CPOT+:0")
-        End SyncLock
+        Pendientes.Add("CPOT+:0")
     End Sub
     Public Sub DecPotencia() Implements ICardComm.DecPotencia
-        SyncLock Pendientes
-            Pendientes.Add("CPOT-:0")
-        End SyncLock
+        Pendientes.Add("CPOT-:0")
     End Sub
     Public Sub IncIncPotencia() Implements ICardComm.IncIncPotencia
-        SyncLock Pendientes
-            Pendientes.Add("CINCPOT+")
-        End SyncLock
+        Pendientes.Add("CINCPOT+")
     End Sub
     Public Sub DecIncPotencia() Implements ICardComm.DecIncPotencia
-        SyncLock Pendientes
-            Pendientes.Add("CINCPOT-")
-        End SyncLock
+        Pendientes.Add("CINCPOT-")
     End Sub
 
     Public Sub SetPar(Par As Double) Implements ICardComm.SetPar
-        SyncLock Pendientes
-            Pendientes.Add("PAR:" + Str(Par))
-        End SyncLock
+        Pendientes.Add("PAR:" + Str(Par))
     End Sub
     ''' <summary>
     ''' Sends the same message as IncPar.
     ''' </summary>
     Public Sub SetModoPar() Implements ICardComm.SetModoPar
-        SyncLock Pendientes
-            Pendientes.Add("CPAR+:0")
-        End SyncLock
+        Pendientes.Add("CPAR+:0")
     End Sub
     Public Sub IncPar() Implements ICardComm.IncPar
-        SyncLock Pendientes
-            Pendientes.Add("CPAR+:0")
-        End SyncLock
+        Pendientes.Add("CPAR+:0")
     End Sub
     Public Sub DecPar() Implements ICardComm.DecPar
-        SyncLock Pendientes
-            Pendientes.Add("CPAR-:0")
-        End SyncLock
+        Pendientes.Add("CPAR-:0")
     End Sub
     Public Sub IncIncPar() Implements ICardComm.IncIncPar
-        SyncLock Pendientes
-            Pendientes.Add("CINCPAR+")
-        End SyncLock
+        Pendientes.Add("CINCPAR+")
     End Sub
     Public Sub DecIncPar() Implements ICardComm.DecIncPar
-        SyncLock Pendientes
-            Pendientes.Add("CINCPAR-")
-        End SyncLock
+        Pendientes.Add("CINCPAR-")
     End Sub
 
     Public Sub SetPendiente(Pendiente As Double) Implements ICardComm.SetPendiente
-        SyncLock Pendientes
-            Pendientes.Add("PEN:" + Str(Pendiente))
-        End SyncLock
+        Pendientes.Add("PEN:" + Str(Pendiente))
     End Sub
     Public Sub IncPendiente() Implements ICardComm.IncPendiente
-        SyncLock Pendientes
-            Pendientes.Add("CPEND+")
-        End SyncLock
+        Pendientes.Add("CPEND+")
     End Sub
     Public Sub DecPendiente() Implements ICardComm.DecPendiente
-        SyncLock Pendientes
-            Pendientes.Add("CPEND-")
-        End SyncLock
+        Pendientes.Add("CPEND-")
     End Sub
     Public Sub IncIncPendiente() Implements ICardComm.IncIncPendiente
-        SyncLock Pendientes
-            Pendientes.Add("CINCPEND+")
-        End SyncLock
+        Pendientes.Add("CINCPEND+")
     End Sub
     Public Sub DecIncPendiente() Implements ICardComm.DecIncPendiente
-        SyncLock Pendientes
-            Pendientes.Add("CINCPEND-")
-        End SyncLock
+        Pendientes.Add("CINCPEND-")
     End Sub
 
     Public Sub PlatoMas() Implements ICardComm.PlatoMas
-        SyncLock Pendientes
-            Pendientes.Add("PLATO+")
-        End SyncLock
+        Pendientes.Add("PLATO+")
     End Sub
     Public Sub PlatoMenos() Implements ICardComm.PlatoMenos
-        SyncLock Pendientes
-            Pendientes.Add("PLATO-")
-        End SyncLock
+        Pendientes.Add("PLATO-")
     End Sub
     Public Sub PiñonMas() Implements ICardComm.PiñonMas
-        SyncLock Pendientes
-            Pendientes.Add("PINON+")
-        End SyncLock
+        Pendientes.Add("PINON+")
     End Sub
     Public Sub PiñonMenos() Implements ICardComm.PiñonMenos
-        SyncLock Pendientes
-            Pendientes.Add("PINON-")
-        End SyncLock
+        Pendientes.Add("PINON-")
     End Sub
 
     Public Sub SetCfgUsuario(Peso As Integer, Altura As Integer) Implements ICardComm.SetCfgUsuario

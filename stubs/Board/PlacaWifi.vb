@@ -6,7 +6,7 @@ Imports Newtonsoft.Json
 ''' <summary>
 ''' Stands in for the WiFi board (config.txt type 0), the one CardComm drives: a TCP server on
 ''' 127.0.0.1, port 60000. Each message CardComm sends is one command and gets one reply, sent
-''' whole in one piece because CardComm reads it with a single Receive. STATUS gets CStatus's
+''' whole in one piece, as the "OK" of a command is read with a single Receive. STATUS gets CStatus's
 ''' JSON (heartRate in tenths, distancia in metres, teclas an empty list as no key is pressed),
 ''' REGISTRO:&lt;t&gt; gets CRegistro's JSON with the samples taken after t (one every 250 ms, the last
 ''' 10 s kept), and every other command changes the board's state and gets "OK":
