@@ -97,10 +97,12 @@ Public Class CardCommSerial
             ' dropped and never retried.
             BufferRec = BufferRec.Substring(FinPaquete + 1)
 
-            Dim TipoTrama As String = StPaquete.Substring(0, 1)
             Try
-                ' Toggles the panel colour on every frame as an activity indicator.
-                If (PicPintar IsNot Nothing) Then PicPintar.BackColor = IIf(PicPintar.BackColor = Color.Red, Color.Black, Color.Red)
+                ' An empty frame (Chr(2) right before Chr(3)) throws here and is dropped.
+                Dim TipoTrama As String = StPaquete.Substring(0, 1)
+                ' Toggles the panel colour on every frame as an activity indicator, on the panel's
+                ' UI thread.
+                If (PicPintar IsNot Nothing) Then PicPintar.BeginInvoke(New MethodInvoker(Sub() PicPintar.BackColor = IIf(PicPintar.BackColor = Color.Red, Color.Black, Color.Red)))
                 Select Case TipoTrama
                  
                     Case "@"
@@ -154,16 +156,18 @@ Public Class CardCommSerial
                         ' The log is capped at 11000 entries by dropping the oldest. Each G frame
                         ' adds one sample using the latest known heart rate, cadence, power and
                         ' speed.
-                        While Registro.reg.Count > 11000
-                            Registro.reg.RemoveAt(0)
-                        End While
-                        Dim m As New CMedida
-                        m.t = Date.Now.Subtract(TInicio).TotalSeconds
-                        m.r = Status.heartRate
-                        m.c = Status.cadence
-                        m.p = Status.power
-                        m.v = Status.speed
-                        Registro.reg.Add(m)
+                        SyncLock Registro.reg
+                            While Registro.reg.Count > 11000
+                                Registro.reg.RemoveAt(0)
+                            End While
+                            Dim m As New CMedida
+                            m.t = Date.Now.Subtract(TInicio).TotalSeconds
+                            m.r = Status.heartRate
+                            m.c = Status.cadence
+                            m.p = Status.power
+                            m.v = Status.speed
+                            Registro.reg.Add(m)
+                        End SyncLock
                     Case "H"
                         Dim Dat As Double = StPaquete.Substring(1)
                     Case "J"
@@ -201,8 +205,12 @@ Public Class CardCommSerial
         End While
         Enviando = True
 
-        Sp.Write(St & vbCrLf)
-        Enviando = False
+        ' Cleared even when the write throws, so that later sends do not wait for ever.
+        Try
+            Sp.Write(St & vbCrLf)
+        Finally
+            Enviando = False
+        End Try
     End Sub
 
 
@@ -373,16 +381,18 @@ Public Class CardCommSerial
     ''' </summary>
     Public Function GetRegistro() As CRegistro Implements ICardComm.GetRegistro
         Dim R As New CRegistro
-        For Each a As CMedida In Registro.reg
-            Dim m As New CMedida
-            m.t = a.t
-            m.p = a.p
-            m.c = a.c
-            m.r = a.r
-            m.v = a.v
-            R.reg.Add(m)
-        Next
-        Registro.reg.Clear()
+        SyncLock Registro.reg
+            For Each a As CMedida In Registro.reg
+                Dim m As New CMedida
+                m.t = a.t
+                m.p = a.p
+                m.c = a.c
+                m.r = a.r
+                m.v = a.v
+                R.reg.Add(m)
+            Next
+            Registro.reg.Clear()
+        End SyncLock
         Return R
     End Function
 

@@ -90,8 +90,8 @@ Public Class CardCommW3
             Try
                 If PicPintar IsNot Nothing Then
                     ' Switches the panel between red and black once for each frame read, as a
-                    ' visible sign that data is arriving.
-                    PicPintar.BackColor = IIf(PicPintar.BackColor = Color.Red, Color.Black, Color.Red)
+                    ' visible sign that data is arriving, on the panel's UI thread.
+                    PicPintar.BeginInvoke(New MethodInvoker(Sub() PicPintar.BackColor = IIf(PicPintar.BackColor = Color.Red, Color.Black, Color.Red)))
                 End If
                 Dim j As JObject
                 j = JObject.Parse(Parte)
@@ -147,22 +147,24 @@ Public Class CardCommW3
 
                             ' Keeps the log bounded. Removing happens before the add, so the
                             ' list holds at most 11001 entries afterwards.
-                            Do While Registro.reg.Count > 11000
-                                Registro.reg.RemoveAt(0)
-                            Loop
-                            ' One sample is logged per "pot_est" key. Heart rate, cadence and
-                            ' speed are taken from Status as it stands now, so values that
-                            ' come later in the same frame only show up in the next sample.
-                            Dim z As New CMedida
-                            ' Seconds since this object was built. Reset clears the log but
-                            ' does not restart TInicio, so times keep counting up across
-                            ' resets.
-                            z.t = (DateTime.Now.Subtract(TInicio)).TotalSeconds
-                            z.r = Status.heartRate
-                            z.c = Status.cadence
-                            z.p = Status.power
-                            z.v = Status.speed
-                            Registro.reg.Add(z)
+                            SyncLock Registro.reg
+                                Do While Registro.reg.Count > 11000
+                                    Registro.reg.RemoveAt(0)
+                                Loop
+                                ' One sample is logged per "pot_est" key. Heart rate, cadence and
+                                ' speed are taken from Status as it stands now, so values that
+                                ' come later in the same frame only show up in the next sample.
+                                Dim z As New CMedida
+                                ' Seconds since this object was built. Reset clears the log but
+                                ' does not restart TInicio, so times keep counting up across
+                                ' resets.
+                                z.t = (DateTime.Now.Subtract(TInicio)).TotalSeconds
+                                z.r = Status.heartRate
+                                z.c = Status.cadence
+                                z.p = Status.power
+                                z.v = Status.speed
+                                Registro.reg.Add(z)
+                            End SyncLock
 
                         Case "pot_c"
                             Status.consignaW = k.Value
@@ -251,7 +253,9 @@ Public Class CardCommW3
                         Case "key"
                             ' Key presses are queued, not overwritten, so none is lost between
                             ' reads of Tecla.
-                            mTeclas.Add(k.Value)
+                            SyncLock mTeclas
+                                mTeclas.Add(k.Value)
+                            End SyncLock
                         Case "key_filtro"
                             mTeclasFiltro = k.Value
                         Case "key_tpitar"
@@ -338,14 +342,21 @@ Public Class CardCommW3
         Next
 
         ' Waits in 10 ms steps while another call is writing, then marks the port as busy for
-        ' its own write.
-        Do While Enviando
-            Thread.Sleep(10)
-        Loop
-        Enviando = True
+        ' its own write. The wait and the mark are made under the lock, so that the serial
+        ' thread's poll and a UI command cannot both pass; the mark is cleared even when the
+        ' write throws.
+        SyncLock Me
+            Do While Enviando
+                Thread.Sleep(10)
+            Loop
+            Enviando = True
+        End SyncLock
         ' Every command ends with CR LF.
-        Sp.Write(St & vbCrLf)
-        Enviando = False
+        Try
+            Sp.Write(St & vbCrLf)
+        Finally
+            Enviando = False
+        End Try
 
     End Sub
 
@@ -574,13 +585,15 @@ Public Class CardCommW3
     ''' </summary>
     Public ReadOnly Property Tecla As Integer
         Get
-            If mTeclas.Count = 0 Then
-                Return 0
-            Else
-                Dim b = mTeclas(0)
-                mTeclas.RemoveAt(0)
-                Return b
-            End If
+            SyncLock mTeclas
+                If mTeclas.Count = 0 Then
+                    Return 0
+                Else
+                    Dim b = mTeclas(0)
+                    mTeclas.RemoveAt(0)
+                    Return b
+                End If
+            End SyncLock
         End Get
     End Property
 
@@ -829,7 +842,7 @@ Public Class CardCommW3
 
         If valor < 0 Then valor = 0
         If valor > 4095 Then valor = 4095
-        mPwm = valor
+        mCadenciaBanco = valor
 
         Enviar("AC " & valor)
 
@@ -840,7 +853,7 @@ Public Class CardCommW3
 
         If valor < 0 Then valor = 0
         If valor > 4095 Then valor = 4095
-        mPwm = valor
+        mSalAnal = valor
 
         Enviar("A " & valor)
     End Sub
@@ -1144,16 +1157,18 @@ Public Class CardCommW3
     ''' </summary>
     Public Function GetRegistro() As CRegistro Implements ICardComm.GetRegistro
         Dim r As New CRegistro
-        For Each f As CMedida In Me.Registro.reg
-            Dim m = New CMedida
-            m.t = f.t
-            m.p = f.p
-            m.c = f.c
-            m.r = f.r
-            m.v = f.v
-            r.reg.Add(m)
-        Next
-        Registro.reg.Clear()
+        SyncLock Registro.reg
+            For Each f As CMedida In Me.Registro.reg
+                Dim m = New CMedida
+                m.t = f.t
+                m.p = f.p
+                m.c = f.c
+                m.r = f.r
+                m.v = f.v
+                r.reg.Add(m)
+            Next
+            Registro.reg.Clear()
+        End SyncLock
         Return r
     End Function
 
