@@ -56,9 +56,10 @@ Public Class CardCommClassic
         If Nombre = "None" Then Exit Sub
 
         ' Up to 10 attempts. Any exception, including a missing or malformed table file, closes
-        ' the port, waits 1 s while pumping messages and tries again.
+        ' the port and the table file, waits 1 s while pumping messages and tries again.
         For c As Integer = 1 To 10
             Sp = New SerialPort(Nombre, 19200, Parity.None, 8, StopBits.One)
+            Dim Str As IO.StreamReader = Nothing
             Try
                 Sp.Open()
                 mConnected = True
@@ -80,7 +81,7 @@ Public Class CardCommClassic
                 ' rpm. Each line is one torque step of 10, and values are stored ×10. Reading
                 ' stops at the first empty line or at end of file, because a Nothing line compares
                 ' equal to "".
-                Dim Str As IO.StreamReader = New IO.StreamReader("grfPar.txt")
+                Str = New IO.StreamReader("grfPar.txt")
                 For cad As Integer = 50 To 120 Step 10
                     TblPar.Add(New List(Of Double))
                 Next
@@ -116,6 +117,7 @@ Public Class CardCommClassic
 
             Catch ex As Exception
                 If (Sp.IsOpen) Then Sp.Close()
+                If Str IsNot Nothing Then Str.Close()
                 Dim T As DateTime = DateTime.Now
                 Do While DateTime.Now.Subtract(T).TotalMilliseconds < 1000
                     Application.DoEvents()
@@ -302,10 +304,12 @@ Public Class CardCommClassic
     ''' </summary>
     Protected Sub Registrar()
         ' Trimming before the add keeps the log at no more than 11001
-        ' entries.
-        Do While Registro.reg.Count > 11000
-            Registro.reg.RemoveAt(0)
-        Loop
+        ' entries. Both hold the log's lock, as GetRegistro's drain on the UI thread does.
+        SyncLock Registro.reg
+            Do While Registro.reg.Count > 11000
+                Registro.reg.RemoveAt(0)
+            Loop
+        End SyncLock
 
         Dim m As New CMedida
         ' Counts seconds since this object was built; Reset does not move
@@ -316,7 +320,9 @@ Public Class CardCommClassic
         m.p = Status.power
         m.v = Status.speed
 
-        Registro.reg.Add(m)
+        SyncLock Registro.reg
+            Registro.reg.Add(m)
+        End SyncLock
     End Sub
     Protected Sub Sp_DataReceived(ByVal sender As Object, ByVal e As System.IO.Ports.SerialDataReceivedEventArgs) Handles Sp.DataReceived
         BufferRec += Sp.ReadExisting
@@ -340,10 +346,13 @@ Public Class CardCommClassic
 
             'Hay que convertir la cadena en alguna variable
 
+            ' An empty frame (ETX right after STX) is skipped.
+            If st = "" Then Continue Do
             Dim tipo As String = st.Substring(0, 1)
 
             Try
-                If mPicPintar IsNot Nothing Then mPicPintar.BackColor = IIf(mPicPintar.BackColor = Color.Red, Color.Black, Color.Red)
+                ' The activity panel belongs to the UI thread, so its toggle is posted there.
+                If mPicPintar IsNot Nothing Then mPicPintar.BeginInvoke(New MethodInvoker(Sub() mPicPintar.BackColor = IIf(mPicPintar.BackColor = Color.Red, Color.Black, Color.Red)))
 
                 Select Case tipo
                     Case "@"
@@ -481,15 +490,20 @@ Public Class CardCommClassic
         If Not mConnected Then Exit Sub
 
         ' Keys handled in DataReceived also reach Enviar, so sends can come from two threads; this
-        ' flag makes one wait for the other.
-        Do While Enviando
-            Application.DoEvents()
-        Loop
+        ' flag, checked and set under the lock, makes one wait for the other.
+        SyncLock Me
+            Do While Enviando
+                Application.DoEvents()
+            Loop
 
-        Enviando = True
+            Enviando = True
+        End SyncLock
         ' Every message, including single control characters, goes out followed by CR LF.
-        Sp.Write(St & vbCrLf)
-        Enviando = False
+        Try
+            Sp.Write(St & vbCrLf)
+        Finally
+            Enviando = False
+        End Try
     End Sub
     Public Sub UpLow()
         Enviar("+")
@@ -712,7 +726,8 @@ Public Class CardCommClassic
         Status.power = mPar * Status.cadence / 95.4926
         Status.consignaP = Par
 
-        Dim v As Double = calcularMando(Par, Status.cadence)
+        ' The table is read with torque ×10 capped at 999, as Temporizador and SetPot read it.
+        Dim v As Double = calcularMando(Math.Min(mPar, 999), Status.cadence)
         Intensidad = v
 
     End Sub
@@ -748,18 +763,22 @@ Public Class CardCommClassic
 
     Public Function GetRegistro() As CRegistro Implements ICardComm.GetRegistro
         Dim Reg As New CRegistro
-        For Each m In Registro.reg
-            Dim n As New CMedida
-            n.t = m.t
-            n.p = m.p
-            n.c = m.c
-            n.r = m.r
-            n.v = m.v
-            Reg.reg.Add(n)
-        Next
+        ' The copy and the Clear hold the log's lock, as Registrar's trim and add on the serial
+        ' thread do.
+        SyncLock Registro.reg
+            For Each m In Registro.reg
+                Dim n As New CMedida
+                n.t = m.t
+                n.p = m.p
+                n.c = m.c
+                n.r = m.r
+                n.v = m.v
+                Reg.reg.Add(n)
+            Next
 
-        ' Each call drains the log, so every entry is returned only once.
-        Registro.reg.Clear()
+            ' Each call drains the log, so every entry is returned only once.
+            Registro.reg.Clear()
+        End SyncLock
         Return Reg
     End Function
 

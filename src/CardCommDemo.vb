@@ -15,13 +15,14 @@ Public Class CardCommDemo
         ' Loads the torque-to-resistance table, one value per line. Reading stops at the first
         ' blank line or at end of file, since ReadLine then returns Nothing, which VB treats as
         ' equal to "".
-        Dim sr As New IO.StreamReader("grfPar90.txt")
-        TblPar.Add(New List(Of Double))
-        While True
-            Dim St As String = sr.ReadLine
-            If St = "" Then Exit While
-            TblPar.Item(0).Add(Val(St))
-        End While
+        Using sr As New IO.StreamReader("grfPar90.txt")
+            TblPar.Add(New List(Of Double))
+            While True
+                Dim St As String = sr.ReadLine
+                If St = "" Then Exit While
+                TblPar.Item(0).Add(Val(St))
+            End While
+        End Using
 
         Status.incrementoW = 5
         Status.incrementoP = 0.5
@@ -50,13 +51,14 @@ Public Class CardCommDemo
             ' 86.8 ms.
             Dim ProxT As Double = 16666.666666666668 / Status.cadence / 4 / 0.8
             Dim Dif As Double = Date.Now.Subtract(UltimaCadencia).TotalMilliseconds
-            If Dif > ProxT Then
+            Do While Dif > ProxT
                 Status.distancia += Bicicleta.DistanciaPulso / 1000
                 Registrar()
-                ' Advancing by ProxT rather than resetting to Now keeps the leftover time. With a
-                ' 100 ms tick, at most one pulse is counted per tick.
+                ' Advancing by ProxT rather than resetting to Now keeps the leftover time. Every
+                ' pulse due is counted, so a 100 ms tick can count several.
                 UltimaCadencia = UltimaCadencia.AddMilliseconds(ProxT)
-            End If
+                Dif -= ProxT
+            Loop
         End If
 
         If mTipoControl = -1 Then Exit Sub
