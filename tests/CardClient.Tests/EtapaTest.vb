@@ -97,12 +97,12 @@ Public Class EtapaTest
             frm.btnEtapaMenos1km.PerformClick()
             frm.btnEtapaMas1km.PerformClick()
             Assert.Equal(0, Desplazamiento(frm))
-            For n = 1 To 4
+            For n = 1 To 3
                 frm.btnEtapaMas100m.PerformClick()
             Next
-            Assert.Equal(300, Desplazamiento(frm))
-            frm.btnEtapaMenos100m.PerformClick()
             Assert.Equal(200, Desplazamiento(frm))
+            frm.btnEtapaMenos100m.PerformClick()
+            Assert.Equal(100, Desplazamiento(frm))
             frm.CEtapa.btnAbortar.PerformClick()
         Finally
             Cerrar(frm)
