@@ -113,16 +113,9 @@ Public Class CardComm : Implements ICardComm
 
                 Dim data(10000) As Byte
                 Sck.Send(System.Text.Encoding.ASCII.GetBytes("STATUS"))
-                ' Gives the controller time to answer, then reads until the reply's braces
-                ' balance, so that a late reply or one in several segments is read whole. A
-                ' closed connection reads 0 bytes and throws.
+                ' Gives the controller time to answer, then reads the reply whole.
                 Threading.Thread.Sleep(TEsperar)
-                Dim st As String = ""
-                Do
-                    Dim n As Integer = Sck.Receive(data, 10000, SocketFlags.None)
-                    If n = 0 Then Throw New SocketException(CInt(SocketError.ConnectionReset))
-                    st &= System.Text.Encoding.ASCII.GetString(data, 0, n)
-                Loop Until st.Count(Function(c) c = "{"c) = st.Count(Function(c) c = "}"c)
+                Dim st As String = LeerRespuesta(data)
 
 
                 status = JsonConvert.DeserializeObject(Of CStatus)(st)
@@ -149,13 +142,7 @@ Public Class CardComm : Implements ICardComm
                 Sck.Send(System.Text.Encoding.ASCII.GetBytes("REGISTRO:" + Str(TLast)))
                 System.Threading.Thread.Sleep(TEsperar)
                 Dim data3(10000) As Byte
-                ' Read whole, as the STATUS reply.
-                st = ""
-                Do
-                    Dim n As Integer = Sck.Receive(data3, 10000, SocketFlags.None)
-                    If n = 0 Then Throw New SocketException(CInt(SocketError.ConnectionReset))
-                    st &= System.Text.Encoding.ASCII.GetString(data3, 0, n)
-                Loop Until st.Count(Function(c) c = "{"c) = st.Count(Function(c) c = "}"c)
+                st = LeerRespuesta(data3)
                 Dim reg As CRegistro = JsonConvert.DeserializeObject(Of CRegistro)(st)
                 If reg IsNot Nothing Then
                     If reg.reg.Count <> 0 Then
@@ -191,6 +178,20 @@ Public Class CardComm : Implements ICardComm
         End While
         Dim kk As Integer = 0
     End Sub
+
+    ''' <summary>
+    ''' Reads one JSON reply until its braces balance, so that a late reply or one in several
+    ''' segments is read whole. A closed connection reads 0 bytes and throws.
+    ''' </summary>
+    Private Function LeerRespuesta(data As Byte()) As String
+        Dim st As String = ""
+        Do
+            Dim n As Integer = Sck.Receive(data, 10000, SocketFlags.None)
+            If n = 0 Then Throw New SocketException(CInt(SocketError.ConnectionReset))
+            st &= System.Text.Encoding.ASCII.GetString(data, 0, n)
+        Loop Until st.Count(Function(c) c = "{"c) = st.Count(Function(c) c = "}"c)
+        Return st
+    End Function
 
     Public Function GetStatus() As CStatus Implements ICardComm.GetStatus
         Return status

@@ -304,23 +304,22 @@ Public Class CardCommClassic
     ''' </summary>
     Protected Sub Registrar()
         ' Trimming before the add keeps the log at no more than 11001
-        ' entries. Both hold the log's lock, as GetRegistro's drain on the UI thread does.
+        ' entries. The trim and the add hold the log's lock, as GetRegistro's drain on the UI
+        ' thread does.
         SyncLock Registro.reg
             Do While Registro.reg.Count > 11000
                 Registro.reg.RemoveAt(0)
             Loop
-        End SyncLock
 
-        Dim m As New CMedida
-        ' Counts seconds since this object was built; Reset does not move
-        ' TInicio.
-        m.t = DateTime.Now.Subtract(TInicio).TotalSeconds
-        m.r = Status.heartRate
-        m.c = Status.cadence
-        m.p = Status.power
-        m.v = Status.speed
+            Dim m As New CMedida
+            ' Counts seconds since this object was built; Reset does not move
+            ' TInicio.
+            m.t = DateTime.Now.Subtract(TInicio).TotalSeconds
+            m.r = Status.heartRate
+            m.c = Status.cadence
+            m.p = Status.power
+            m.v = Status.speed
 
-        SyncLock Registro.reg
             Registro.reg.Add(m)
         End SyncLock
     End Sub

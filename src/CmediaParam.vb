@@ -23,15 +23,14 @@ Public Class CMediaParam
             mValor = value
             mMaximo = value
             mTotal = 0
-            mTTotal = 0
             Exit Sub
         End If
         Dim i = DateTime.Now.Subtract(TMedidaAnt).TotalMilliseconds
         TMedidaAnt = DateTime.Now
         mTotal += (i) * mValor
-        mTTotal += i
         mValor = value
-        If mTTotal > 0 Then Me.Media = mTotal / mTTotal
+        Dim T As Double = TMedidaAnt.Subtract(TMedidaInicio).TotalMilliseconds
+        If T > 0 Then Me.Media = mTotal / T
         ' Maximo changes only when a later value exceeds the first one.
         If value > mMaximo Then
             mMaximo = value
