@@ -76,6 +76,17 @@ Module Ayudas
         Return True
     End Function
 
+    ''' <summary>
+    ''' The next notice is noted and accepted.
+    ''' </summary>
+    Public Sub Anotar(Avisos As List(Of String))
+        Responder(Of FrmNotificar)(
+            Sub(f)
+                Avisos.Add(f.lbPregunta.Text)
+                f.btnSi.PerformClick()
+            End Sub)
+    End Sub
+
     Public Function Pendientes() As Integer
         Return Respuestas.Count
     End Function

@@ -98,10 +98,7 @@ Public Class EsfuerzoTest
 
             Dim avisos As New List(Of String)
             For i = 1 To 3
-                Responder(Of FrmNotificar)(Sub(n)
-                                               avisos.Add(n.lbPregunta.Text)
-                                               n.btnSi.PerformClick()
-                                           End Sub)
+                Anotar(avisos)
             Next
             Dim pasos As New List(Of String)
             ResponderLuego(Of FrmPruebaEsfuerzo)(

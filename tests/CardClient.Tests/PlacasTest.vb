@@ -40,17 +40,6 @@ Public Class PlacasTest
     End Sub
 
     ''' <summary>
-    ''' The next notice is noted and accepted.
-    ''' </summary>
-    Private Shared Sub Anotar(Avisos As List(Of String))
-        Responder(Of FrmNotificar)(
-            Sub(f)
-                Avisos.Add(f.lbPregunta.Text)
-                f.btnSi.PerformClick()
-            End Sub)
-    End Sub
-
-    ''' <summary>
     ''' FrmLibre's private fields of the key check.
     ''' </summary>
     Private Shared Function Campo(Nombre As String) As FieldInfo

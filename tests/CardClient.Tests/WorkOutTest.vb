@@ -92,10 +92,7 @@ Public Class WorkOutTest
         Try
             Dim avisos As New List(Of String)
             For i = 1 To 3
-                Responder(Of FrmNotificar)(Sub(n)
-                                               avisos.Add(n.lbPregunta.Text)
-                                               n.btnSi.PerformClick()
-                                           End Sub)
+                Anotar(avisos)
             Next
             Dim pasos As New List(Of String)
             ResponderLuego(Of FrmWorkOut)(
@@ -158,10 +155,7 @@ Public Class WorkOutTest
         Try
             Dim avisos As New List(Of String)
             For i = 1 To 2
-                Responder(Of FrmNotificar)(Sub(n)
-                                               avisos.Add(n.lbPregunta.Text)
-                                               n.btnSi.PerformClick()
-                                           End Sub)
+                Anotar(avisos)
             Next
             Dim pasos As New List(Of String)
             ResponderLuego(Of FrmWorkOut)(
