@@ -364,13 +364,13 @@ Public Class CardCommClassic
                                 '@63SSSS
                                 'Parametro de cadencia
                                 Dim cad As String = st.Substring(3, 4)
-                                Dim par As Integer = FourDigHexa(cad)
+                                Dim periodo As Integer = FourDigHexa(cad)
 
-                                If par <> 0 Then
+                                If periodo <> 0 Then
                                     ' SSSS is a hex period count and 30300 divided by it gives
                                     ' rpm; for example "0194" is 404, which gives 75 rpm. Readings
                                     ' under 30 rpm count as 0.
-                                    Status.cadence = FCadencia.Acumular(30300 / par)
+                                    Status.cadence = FCadencia.Acumular(30300 / periodo)
                                     If Status.cadence < 30 Then Status.cadence = 0
                                 Else
                                     Status.cadence = 0
@@ -792,8 +792,8 @@ Public Class CardCommClassic
         ' Chainring over sprocket, times cadence and desarrollo, then ×60/1 000 000; for example
         ' 90 rpm, 53/11 and desarrollo 2100 give about 54.6.
         Dim cambio As Double = Bicicleta.platos(Bicicleta.plato) / Bicicleta.piñones(Bicicleta.piñon)
-        Dim dum As Double = (Status.cadence * Bicicleta.desarrollo * cambio)
-        Status.speed = dum * 60 / 1000000
+        Dim mmPorMinuto As Double = (Status.cadence * Bicicleta.desarrollo * cambio)
+        Status.speed = mmPorMinuto * 60 / 1000000
 
         Return Status
     End Function

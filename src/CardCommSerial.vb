@@ -110,10 +110,10 @@ Public Class CardCommSerial
                         Select Case Tip
                             Case "63"
                                 Dim Dat As String = StPaquete.Substring(3, 4)
-                                Dim Pwm As Integer = FourDigHexa(Dat)
+                                Dim Periodo As Integer = FourDigHexa(Dat)
                                 ' Cadence is 30300 / period. For example, a period of 505 gives
                                 ' 60. A zero period means the wheel is stopped.
-                                If Pwm <> 0 Then Status.cadence = (30300) / Pwm Else Status.cadence = 0
+                                If Periodo <> 0 Then Status.cadence = (30300) / Periodo Else Status.cadence = 0
                             Case "62"
                                 Dim Dat As String = StPaquete.Substring(3, 2)
                                 Dim Pwm As Integer = TwoDigHexa(Dat)

@@ -1,10 +1,10 @@
 ''' <summary>
 ''' A tile of the live view: its title, the reading in big type with its unit, and the average
-''' and maximum of the readings since the last Reset. A click anywhere on it raises Clikado.
+''' and maximum of the readings since the last Reset. A click anywhere on it raises Clicado.
 ''' </summary>
 Public Class CtElement
 
-    Public Event Clikado()
+    Public Event Clicado()
 
     ''' <summary>
     ''' Average of the readings given to Valor since the last Reset, one reading per refresh.
@@ -76,6 +76,6 @@ Public Class CtElement
     End Sub
 
     Private Sub CtElement_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Click, lbTitulo.Click, lbValor.Click, lbMedida.Click, lbMedia.Click, lbMaximo.Click
-        RaiseEvent Clikado()
+        RaiseEvent Clicado()
     End Sub
 End Class

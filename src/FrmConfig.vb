@@ -2,7 +2,7 @@ Public Class FrmConfig
     ''' <summary>
     ''' Both buttons show the same restart notice, then close this form.
     ''' </summary>
-    Private Sub btnAceptar_Click(sender As Object, e As EventArgs) Handles btnECG.Click
+    Private Sub btnECG_Click(sender As Object, e As EventArgs) Handles btnECG.Click
         MessageBox.Show("INICIE LA BICICLETA PARA QUE LOS CAMBIOS TENGAN EFECTO")
         Me.Close()
     End Sub

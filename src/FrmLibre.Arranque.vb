@@ -251,7 +251,7 @@ Partial Public Class FrmLibre
         '------------------------------------------------------------------------------------------------------------
         RcLap = TbLaps.NewRow
         '------------------------------------------------------------------------------------------------------------
-        CStatus = New ControlStatus(pnlPerfil, TbDatos)
+        ControlStatus = New ControlStatus(pnlPerfil, TbDatos)
         '------------------------------------------------------------------------------------------------------------
         Placa.PicPintar = pnlComm
         ' The board is reset and given its starting power before the timers run.

@@ -420,7 +420,7 @@ Partial Public Class FrmLibre
 
         DeltaLap = Now.Subtract(TLapAnt).TotalMilliseconds
         TLapAnt = Now
-        TotalPowrLap += DeltaLap * Status.power
+        TotalPotenciaLap += DeltaLap * Status.power
         DeltaVuelta = Now.Subtract(TInicioLap).TotalMilliseconds
 
         If Grabando Then
@@ -432,7 +432,7 @@ Partial Public Class FrmLibre
 
         ' The power-time sum is reset to zero rather than capped once it passes 1,000,000; at 200
         ' W with 1000 ms passes it adds 200,000 each time, so it restarts after about five passes.
-        If TotalPowrLap > 1000000 Then TotalPowrLap = 0
+        If TotalPotenciaLap > 1000000 Then TotalPotenciaLap = 0
         If Now.Subtract(TInicioLap).TotalHours > 0.0002777777777777778 Then
             If Status.slope > 0 Then
                 ' Climb is the distance covered since the previous pass times slope times 10; 0.1
@@ -490,7 +490,7 @@ Partial Public Class FrmLibre
         ' either way.
         If Placa IsNot Nothing Then Placa.Reset()
     End Sub
-    Private Sub CtPotencia_Clikado() Handles CtPotencia.Clikado
+    Private Sub CtPotencia_Clicado() Handles CtPotencia.Clicado
         ' These tiles only switch panels in NORMAL mode, so a running program cannot be
         ' interrupted.
         If Modo <> "NORMAL" Then Exit Sub
@@ -502,7 +502,7 @@ Partial Public Class FrmLibre
         Modo = "NORMAL"
     End Sub
 
-    Private Sub CtPar_Clikado() Handles CtPar.Clikado
+    Private Sub CtPar_Clicado() Handles CtPar.Clicado
         If Modo <> "NORMAL" Then Exit Sub
         OcultarPaneles()
         CLibre.Visible = True
@@ -512,7 +512,7 @@ Partial Public Class FrmLibre
         Placa.SetPar(Status.par)
     End Sub
 
-    Private Sub CtVelocidad_Clikado() Handles ctVelocidad.Clikado
+    Private Sub CtVelocidad_Clicado() Handles ctVelocidad.Clicado
         If Modo <> "NORMAL" Then Exit Sub
         OcultarPaneles()
         CLibre.Visible = True

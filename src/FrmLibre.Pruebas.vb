@@ -374,7 +374,7 @@ Partial Public Class FrmLibre
         Modo = "WINGATE"
     End Sub
 
-    Private Sub CWingate_clickado() Handles CWingate.clickado
+    Private Sub CWingate_Iniciar() Handles CWingate.Iniciar
 
         Select Case Wingate.estado
             Case "INICIO"
@@ -470,7 +470,7 @@ Partial Public Class FrmLibre
 
                 ' Fresh chart control and an empty table, so the data holds only the sprint. The
                 ' result of GetRegistro is not used here.
-                CStatus = New ControlStatus(pnlPerfil, TbDatos)
+                ControlStatus = New ControlStatus(pnlPerfil, TbDatos)
                 TbDatos.Rows.Clear()
                 Placa.GetRegistro()
             End If
@@ -559,7 +559,7 @@ Partial Public Class FrmLibre
             TLapAnt = DateTime.Now
 
             DistanciaLapAnt = 0
-            TotalPowrLap = 0
+            TotalPotenciaLap = 0
             PotenciaMaxLap = 0
             DistanciaIniLap = 0
             ElevPosLap = 0
@@ -643,7 +643,7 @@ Partial Public Class FrmLibre
         TLapAnt = DateTime.Now
         DistanciaIniLap = Placa.GetStatus.distancia
         PotenciaMaxLap = 0
-        TotalPowrLap = 0
+        TotalPotenciaLap = 0
         ElevPosLap = 0
         ElevNegLap = 0
         KCalLap = 0

@@ -24,10 +24,6 @@ Partial Public Class FrmLibre
     ''' </summary>
     Dim proc As Process
 
-    ''' <summary>
-    ''' The field named CStatus further down shares its name with this type. Rename either one with
-    ''' care, because a plain reference to CStatus inside the class may bind to the field.
-    ''' </summary>
     Dim Status As CStatus
 
     ''' <summary>
@@ -45,7 +41,7 @@ Partial Public Class FrmLibre
     Dim DistanciaIniLap As Double
     Dim PotenciaMaxLap As Integer
     Dim DistanciaLapAnt As Double
-    Dim TotalPowrLap As Double
+    Dim TotalPotenciaLap As Double
     Dim ElevPosLap As Double
     Dim ElevNegLap As Double
     Dim KCalLap As Double
@@ -57,7 +53,7 @@ Partial Public Class FrmLibre
     Dim WorkOut As CPruebaWorkOut
     Dim Wingate As CPruebaWingate
     Dim TbDatos As DataTable
-    Dim CStatus As ControlStatus
+    Dim ControlStatus As ControlStatus
     Dim ControlEtapaGpx As ControlEtapaGpx
 
 

@@ -17,8 +17,8 @@ Public Class FrmScanSerialPorts
         ' one's.
         Comunicado = False
         t.Start()
-        Dim [TO] As DateTime = DateTime.Now
-        Do While (DateTime.Now.Subtract([TO]).TotalMilliseconds < 5000) And (Comunicado = False)
+        Dim Inicio As DateTime = DateTime.Now
+        Do While (DateTime.Now.Subtract(Inicio).TotalMilliseconds < 5000) And (Comunicado = False)
 
             Application.DoEvents()
         Loop
@@ -48,10 +48,10 @@ Public Class FrmScanSerialPorts
             sp.Open()
             ' The command is framed between Chr(2) and Chr(3).
             sp.Write(Chr(2) & "@0040" & Chr(3))
-            Dim [TO] As DateTime = DateTime.Now
+            Dim Inicio As DateTime = DateTime.Now
             ' ReadExisting does not block, so everything that arrives within half a second is
             ' gathered here.
-            Do While DateTime.Now.Subtract([TO]).TotalSeconds < 0.5
+            Do While DateTime.Now.Subtract(Inicio).TotalSeconds < 0.5
                 Application.DoEvents()
                 cadresp &= sp.ReadExisting()
             Loop

@@ -57,11 +57,11 @@ Partial Class FrmUsuario
         Me.cmbDiametro = New System.Windows.Forms.ComboBox()
         Me.Label14 = New System.Windows.Forms.Label()
         Me.Label15 = New System.Windows.Forms.Label()
-        Me.txPesoBii = New System.Windows.Forms.TextBox()
+        Me.txPesoBici = New System.Windows.Forms.TextBox()
         Me.Label16 = New System.Windows.Forms.Label()
         Me.TabControl1 = New System.Windows.Forms.TabControl()
         Me.TabCardio = New System.Windows.Forms.TabPage()
-        Me.lbCardioo = New System.Windows.Forms.TextBox()
+        Me.txCardio = New System.Windows.Forms.TextBox()
         Me.Button1 = New System.Windows.Forms.Button()
         Me.lstCardio = New System.Windows.Forms.ListBox()
         Me.btnScanCardio = New System.Windows.Forms.Button()
@@ -452,14 +452,14 @@ Partial Class FrmUsuario
         Me.Label15.TabIndex = 93
         Me.Label15.Text = "Kg"
         '
-        'txPesoBii
+        'txPesoBici
         '
-        Me.txPesoBii.Font = New System.Drawing.Font("Microsoft Sans Serif", 14.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.txPesoBii.Location = New System.Drawing.Point(112, 314)
-        Me.txPesoBii.Name = "txPesoBii"
-        Me.txPesoBii.Size = New System.Drawing.Size(72, 29)
-        Me.txPesoBii.TabIndex = 92
-        Me.txPesoBii.Text = "83"
+        Me.txPesoBici.Font = New System.Drawing.Font("Microsoft Sans Serif", 14.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.txPesoBici.Location = New System.Drawing.Point(112, 314)
+        Me.txPesoBici.Name = "txPesoBici"
+        Me.txPesoBici.Size = New System.Drawing.Size(72, 29)
+        Me.txPesoBici.TabIndex = 92
+        Me.txPesoBici.Text = "83"
         '
         'Label16
         '
@@ -488,7 +488,7 @@ Partial Class FrmUsuario
         '
         'TabCardio
         '
-        Me.TabCardio.Controls.Add(Me.lbCardioo)
+        Me.TabCardio.Controls.Add(Me.txCardio)
         Me.TabCardio.Controls.Add(Me.Button1)
         Me.TabCardio.Controls.Add(Me.lstCardio)
         Me.TabCardio.Controls.Add(Me.btnScanCardio)
@@ -499,13 +499,13 @@ Partial Class FrmUsuario
         Me.TabCardio.Text = "Cardio"
         Me.TabCardio.UseVisualStyleBackColor = True
         '
-        'lbCardioo
+        'txCardio
         '
-        Me.lbCardioo.Font = New System.Drawing.Font("Microsoft Sans Serif", 14.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.lbCardioo.Location = New System.Drawing.Point(16, 129)
-        Me.lbCardioo.Name = "lbCardioo"
-        Me.lbCardioo.Size = New System.Drawing.Size(72, 29)
-        Me.lbCardioo.TabIndex = 85
+        Me.txCardio.Font = New System.Drawing.Font("Microsoft Sans Serif", 14.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.txCardio.Location = New System.Drawing.Point(16, 129)
+        Me.txCardio.Name = "txCardio"
+        Me.txCardio.Size = New System.Drawing.Size(72, 29)
+        Me.txCardio.TabIndex = 85
         '
         'Button1
         '
@@ -588,7 +588,7 @@ Partial Class FrmUsuario
         Me.TbBicicleta.Controls.Add(Me.Label11)
         Me.TbBicicleta.Controls.Add(Me.Label15)
         Me.TbBicicleta.Controls.Add(Me.Label12)
-        Me.TbBicicleta.Controls.Add(Me.txPesoBii)
+        Me.TbBicicleta.Controls.Add(Me.txPesoBici)
         Me.TbBicicleta.Controls.Add(Me.ListaPlatos)
         Me.TbBicicleta.Controls.Add(Me.Label16)
         Me.TbBicicleta.Controls.Add(Me.PlatoBorrar)
@@ -1238,7 +1238,7 @@ Partial Class FrmUsuario
     Friend WithEvents cmbDiametro As System.Windows.Forms.ComboBox
     Friend WithEvents Label14 As System.Windows.Forms.Label
     Friend WithEvents Label15 As System.Windows.Forms.Label
-    Friend WithEvents txPesoBii As System.Windows.Forms.TextBox
+    Friend WithEvents txPesoBici As System.Windows.Forms.TextBox
     Friend WithEvents Label16 As System.Windows.Forms.Label
     Friend WithEvents TabControl1 As System.Windows.Forms.TabControl
     Friend WithEvents TbUsuario As System.Windows.Forms.TabPage
@@ -1304,7 +1304,7 @@ Partial Class FrmUsuario
     Friend WithEvents Timer1 As System.Windows.Forms.Timer
     Friend WithEvents lstCardio As System.Windows.Forms.ListBox
     Friend WithEvents Button1 As System.Windows.Forms.Button
-    Friend WithEvents lbCardioo As System.Windows.Forms.TextBox
+    Friend WithEvents txCardio As System.Windows.Forms.TextBox
     Friend WithEvents Label36 As Label
     Friend WithEvents cmbRefresco As ComboBox
 End Class

@@ -34,7 +34,7 @@ Public Class FrmUsuario
             ' Diametro is the combo index, 0 to 5, over 24", 26", 27", 27.5", 29" and 700 mm. The
             ' default 3 is 27.5".
             General.Bicicleta.Diametro = cmbDiametro.SelectedIndex
-            General.Bicicleta.PesoBici = Convert.ToInt32(txPesoBii.Text)
+            General.Bicicleta.PesoBici = Convert.ToInt32(txPesoBici.Text)
 
 
         Catch ex As Exception
@@ -81,7 +81,7 @@ Public Class FrmUsuario
 
             BicicletaTmp.Nombre = txNombreBici.Text
             BicicletaTmp.Diametro = cmbDiametro.SelectedIndex
-            BicicletaTmp.PesoBici = Convert.ToInt32(txPesoBii.Text)
+            BicicletaTmp.PesoBici = Convert.ToInt32(txPesoBici.Text)
 
         Catch ex As Exception
             General.Notificar("Error en los datos")
@@ -281,7 +281,7 @@ Public Class FrmUsuario
 
         txNombreBici.Text = BicicletaTmp.Nombre
         cmbDiametro.SelectedIndex = BicicletaTmp.Diametro
-        txPesoBii.Text = BicicletaTmp.PesoBici
+        txPesoBici.Text = BicicletaTmp.PesoBici
         RefrescarPlatos()
 
 
@@ -504,7 +504,7 @@ Public Class FrmUsuario
             BicicletaTmp = Leido
 
             txNombreBici.Text = BicicletaTmp.Nombre
-            txPesoBii.Text = BicicletaTmp.PesoBici
+            txPesoBici.Text = BicicletaTmp.PesoBici
             cmbDiametro.SelectedIndex = BicicletaTmp.Diametro
             RefrescarPlatos()
 
@@ -750,7 +750,7 @@ Public Class FrmUsuario
         If Not (General.TipoPlaca = General.PLACA_W3) Then Return
 
         Dim comW3 As CardCommW3 = General.Placa
-        lbCardioo.Text = comW3.Cardio
+        txCardio.Text = comW3.Cardio
 
         Dim heartNames As List(Of String) = comW3.HeartNames()
 

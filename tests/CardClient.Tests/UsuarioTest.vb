@@ -171,7 +171,7 @@ Public Class UsuarioTest
                     f.ListaPlatos.SelectedIndex = 0
                     Assert.Equal("", Aviso(f.PlatoBorrar))
                     Assert.Equal("", Numero(f.PlatoAñadir, "34"))
-                    f.cmbDiametro.SelectedIndex = 4 : f.txPesoBii.Text = "9"
+                    f.cmbDiametro.SelectedIndex = 4 : f.txPesoBici.Text = "9"
                     Assert.Equal("", Aviso(f.btnAplicarBicicleta))
                     f.TabControl1.SelectedTab = f.TbPista
                     f.txTemperatura.Text = "15"
@@ -204,7 +204,7 @@ Public Class UsuarioTest
             frm = ArrancarPrincipal(
                 Sub(f)
                     vistos = {f.txNombre.Text, f.txPeso.Text, f.txAltura.Text, Lista(f.ListaPlatos), f.cmbDiametro.SelectedIndex.ToString,
-                              f.txPesoBii.Text, f.txTemperatura.Text, f.cmbRefresco.SelectedIndex.ToString}
+                              f.txPesoBici.Text, f.txTemperatura.Text, f.cmbRefresco.SelectedIndex.ToString}
                     f.Close()
                 End Sub)
             Assert.Equal({"Ana", "77", "182", "34,53", "4", "9", "15", "2"}, vistos)
@@ -247,16 +247,16 @@ Public Class UsuarioTest
                     Assert.Equal("", Aviso(f.btnAplicarUsuario))
 
                     f.TabControl1.SelectedTab = f.TbBicicleta
-                    f.txNombreBici.Text = "Pista" : f.cmbDiametro.SelectedIndex = 1 : f.txPesoBii.Text = "8"
+                    f.txNombreBici.Text = "Pista" : f.cmbDiametro.SelectedIndex = 1 : f.txPesoBici.Text = "8"
                     Assert.Equal("", Numero(f.PlatoAñadir, "30"))
                     ResponderArchivo(Path.Combine(d, "pista.crdbi"))
                     Assert.Equal("", Aviso(f.btnGuardarBicicleta))
                     f.ListaPlatos.SelectedIndex = 0
                     Assert.Equal("", Aviso(f.PlatoBorrar))
-                    f.cmbDiametro.SelectedIndex = 3 : f.txPesoBii.Text = "12"
+                    f.cmbDiametro.SelectedIndex = 3 : f.txPesoBici.Text = "12"
                     ResponderArchivo(Path.Combine(d, "pista.crdbi"))
                     Assert.Equal("", Aviso(f.btnCargarBicicleta))
-                    Assert.Equal({"30,39,53", "1", "8"}, {Lista(f.ListaPlatos), f.cmbDiametro.SelectedIndex.ToString, f.txPesoBii.Text})
+                    Assert.Equal({"30,39,53", "1", "8"}, {Lista(f.ListaPlatos), f.cmbDiametro.SelectedIndex.ToString, f.txPesoBici.Text})
                     Assert.Equal("", Aviso(f.btnAplicarBicicleta))
 
                     f.TabControl1.SelectedTab = f.TbPista
@@ -382,7 +382,7 @@ Public Class UsuarioTest
                     Assert.Equal(68.0, Driver(Of KUsuario)("Usuario").Peso)
 
                     f.TabControl1.SelectedTab = f.TbBicicleta
-                    f.txPesoBii.Text = ""
+                    f.txPesoBici.Text = ""
                     Assert.Equal("Error en los datos", Aviso(f.btnAplicarBicicleta))
                     Assert.Equal(7, General.Bicicleta.PesoBici)
 
@@ -562,12 +562,12 @@ Public Class UsuarioTest
                     Assert.Equal(0, f.lstCardio.Items.Count)
                     f.btnScanCardio.PerformClick()
                     Assert.True(Esperar(Function() Lista(f.lstCardio) = "Banda 1", 5), Lista(f.lstCardio))
-                    Assert.True(Esperar(Function() f.lbCardioo.Text = "137", 5), f.lbCardioo.Text)
+                    Assert.True(Esperar(Function() f.txCardio.Text = "137", 5), f.txCardio.Text)
                     f.lstCardio.SelectedIndex = 0
                     f.Button1.PerformClick()
                     Dim t0 As Date = Now
                     Esperar(Function() Now.Subtract(t0).TotalSeconds > 1)
-                    Assert.Equal("137", f.lbCardioo.Text)
+                    Assert.Equal("137", f.txCardio.Text)
                     f.Close()
                 End Sub)
             Assert.Equal("137", frm.CtHeartRate.Valor)
