@@ -145,9 +145,6 @@ Public Class CardComm : Implements ICardComm
                 st = LeerRespuesta(data3)
                 Dim reg As CRegistro = JsonConvert.DeserializeObject(Of CRegistro)(st)
                 If reg IsNot Nothing Then
-                    If reg.reg.Count <> 0 Then
-                        Dim kkk As Integer = 0
-                    End If
                     TLast = reg.tLast
                     regActual.tLast = TLast
                     SyncLock regActual.reg
@@ -176,7 +173,6 @@ Public Class CardComm : Implements ICardComm
             ' One cycle lasts about 50 ms plus one TEsperar per exchange.
             Threading.Thread.Sleep(50)
         End While
-        Dim kk As Integer = 0
     End Sub
 
     ''' <summary>

@@ -255,7 +255,6 @@ Public Class CardCommClassic
 
         'Calculo de carga
         Dim p As Double = mPar
-        Dim pd As Integer = 1
         If p > 999 Then p = 999
         If p <= 0 Then p = 0
 
@@ -338,7 +337,6 @@ Public Class CardCommClassic
 
             indice = BufferRec.IndexOf(Chr(2))
             Dim st As String = BufferRec.Substring(indice + 1, indice2 - indice - 1)
-            Dim og As String = BufferRec
             ' The frame leaves the buffer before it is parsed, so a frame that throws inside the
             ' Try is dropped, not retried.
             BufferRec = BufferRec.Substring(indice2 + 1)
@@ -359,7 +357,6 @@ Public Class CardCommClassic
                             Case "63" 'Generado cuando el pulsador del sensor pasa a estar ON
                                 TUltimoPulso = DateTime.Now
                                 Status.distancia += Bicicleta.DistanciaPulso / 1000.0
-                                Dim rapido As Boolean = True
 
                                 '@63SSSS
                                 'Parametro de cadencia
@@ -475,13 +472,10 @@ Public Class CardCommClassic
                                 ' character, so four bytes give a four-character serial.
                                 StSerial = DgtHexa(TwoDigHexa(st.Substring(5, 2))) & DgtHexa(TwoDigHexa(st.Substring(7, 2))) & _
                                     DgtHexa(TwoDigHexa(st.Substring(9, 2))) & DgtHexa(TwoDigHexa(st.Substring(11, 2)))
-                            Case Else
-                                Dim cc As Integer = 0
                         End Select
 
                 End Select
             Catch ex As Exception
-                Dim c = 0
             End Try
         Loop
     End Sub
@@ -528,7 +522,6 @@ Public Class CardCommClassic
         Enviar("y")
     End Sub
     Public Sub SetVersion(ByVal cuala As Integer)
-        Dim st As String = cuala.ToString("00")
         Enviar("V" & cuala.ToString("00"))
         ' This repeats the 0x11 and 0x12 sequence from startup, and the sleeps block the calling
         ' thread for 700 ms in all.

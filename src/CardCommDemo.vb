@@ -96,17 +96,15 @@ Public Class CardCommDemo
             End If
         End If
         mParCal += (mParSat - mParCal) / 2000
-        Dim NumMuestras As Integer = 1
         Dim Par As Double = mPar
 
         ' CInt(Par) indexes the table, so it needs at least 901 entries. Torque outside (0, 900]
         ' falls back to index 0.
         If (Par > 900 Or Par <= 0) Then Par = 0
 
-        Dim Resist As Double = TblPar.Item(0)(CInt((Par)))
-        Dim PorInt As Double = Resist
+        Dim Resist As Double = TblPar.Item(0)(CInt(Par))
 
-        Intensidad = PorInt
+        Intensidad = Resist
         If Status.cadence = 0 Then Intensidad = 0 Else Intensidad = mIntensidad
     End Sub
 

@@ -92,7 +92,6 @@ Public Class CardCommSerial
             Ini = BufferRec.IndexOf(Chr(2))
             Dim StPaquete As String = BufferRec.Substring(Ini + 1, FinPaquete - Ini - 1)
 
-            Dim Paquete As String = BufferRec
             ' The buffer is advanced before parsing. A frame that fails to parse is therefore
             ' dropped and never retried.
             BufferRec = BufferRec.Substring(FinPaquete + 1)
@@ -189,7 +188,6 @@ Public Class CardCommSerial
             Catch ex As Exception
                 ' Parse errors are swallowed so the remaining frames in the buffer are still
                 ' processed.
-                Dim A As Integer = 0
             End Try
         End While
 

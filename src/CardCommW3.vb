@@ -320,7 +320,6 @@ Public Class CardCommW3
 
                 Next
             Catch ex As Exception
-                Dim dsda As Integer = 0
             End Try
         Loop
 

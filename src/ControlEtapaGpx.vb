@@ -74,7 +74,6 @@ Public Class ControlEtapaGpx
     Public Sub New(pnl As Panel, pnlC As Panel, stfile As String)
         Me.pnl = pnl
         Me.pnlC = pnlC
-        Me.TbDatos = TbDatos
         ' DoubleBuffered is a protected Control property, so it is set through reflection to stop
         ' flicker when the panels repaint.
         pnl.GetType.GetProperty("DoubleBuffered", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).SetValue(pnl, True, Nothing)
@@ -110,7 +109,6 @@ Public Class ControlEtapaGpx
         For n = 1 To 100
             filtroEle.acumular(Val(dt.Rows(0)("ele")))
         Next
-        Dim v As Double = filtroEle.valor
         ' Starts the smoothing at the first elevation so the filtered profile does not ramp up
         ' from 0.
         filtroEle.SetValue(Val(dt.Rows(0)("ele")))
@@ -327,8 +325,6 @@ Public Class ControlEtapaGpx
             Dim dr As DataRow = TbDatos.Rows(n)
             If dr("inc") >= mPosActual Then
                 Dim p As New Pen(Color.Red, 3)
-                Dim d As Double = dr("inc")
-                Dim dt As Integer = TTransX(CInt(d * TAnchura / TMax))
                 Dim pt As New PointF
                 ' Uses the same mapping as PolyCircuito, so the marker sits on the outline.
                 pt.X = 10 + (dr("x") - XMin) * (pnlC.Height - 20) / (XMax - XMin)

@@ -267,7 +267,6 @@ Public Class ControlStatus
                 o.Dispose()
             Next
         Catch ex As Exception
-            Dim e = 0
         End Try
     End Sub
 End Class

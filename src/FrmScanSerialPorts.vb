@@ -68,7 +68,6 @@ Public Class FrmScanSerialPorts
             End If
 
         Catch ex As Exception
-            Dim i As Integer = 0
             sp.Close()
         End Try
 
@@ -111,9 +110,7 @@ Public Class FrmScanSerialPorts
     Private Sub btnScanear_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnScanear.Click
         lbConectando.Visible = True
         Dim ok As Boolean = False
-        Dim p As String = ""
         For Each pp As String In My.Computer.Ports.SerialPortNames
-            p = pp
             If Escanear(pp) Then
                 ok = True
                 Exit For

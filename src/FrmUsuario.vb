@@ -11,8 +11,6 @@ Public Class FrmUsuario
     ''' </summary>
     Private NumHearts As Integer = 0
 
-    Private c As Integer = 0
-
     Private Function ObtenerDatos() As Boolean
 
         If General.Bicicleta.Platos.Count = 0 Or General.Bicicleta.Pinones.Count = 0 Then
