@@ -12,7 +12,6 @@ Public Class CMediaParam
     End Sub
     Private mValor As Double? = Nothing
     Private mTotal As Double
-    Private mTTotal As Double
     Private mMaximo As Double
     Public Media As Double = 0
     Public Maximo As Double = 0

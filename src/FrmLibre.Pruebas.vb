@@ -290,7 +290,6 @@ Partial Public Class FrmLibre
                 CEtapa.lbVelocidadMedia.Text = ctVelocidad.media.ToString("0.0")
                 CEtapa.lbPendiente.Text = Status.slope.ToString("0.0").Replace(",", ".")
 
-                Dim Vm As Double = Status.distancia * 3.6 / (DateTime.Now.Subtract(PEtapa.TInicio).TotalSeconds)
                 ' Example: distancia 2.35 with OffsetEtapa 500 gives PosActual 2850.
                 ControlEtapaGpx.PosActual = Status.distancia * 1000 + OffsetEtapa
 
