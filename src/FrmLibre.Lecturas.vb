@@ -284,8 +284,8 @@ Partial Public Class FrmLibre
                 lbPwm.Text = (Status.rawPwm * 24.0# / 2550.0#).ToString("0.000")
             Case PLACA_CLASICA
                 ' A value of 2550 shows 4.000 A.
-                lbMag.Text = CStr((CardS.Amperios * 4 / 2550).ToString("0.000")) & " A"
-                lbPwm.Text = CStr((Status.rawPwm * 24 / 2550).ToString("0.000")) & " V"
+                lbMag.Text = (CardS.Amperios * 4 / 2550).ToString("0.000") & " A"
+                lbPwm.Text = (Status.rawPwm * 24 / 2550).ToString("0.000") & " V"
         End Select
 
         pnlTGrafica.Visible = (Modo = "NORMAL")

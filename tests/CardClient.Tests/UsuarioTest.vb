@@ -431,7 +431,7 @@ Public Class UsuarioTest
     End Sub
 
     ''' <summary>
-    ''' Issue 3: in a free ride the lap's kcal, in the laps grid, and lbKCal grow with the power
+    ''' In a free ride the lap's kcal, in the laps grid, and lbKCal grow with the power
     ''' that the rider holds: a lap at 100 W, then one at 600 W.
     ''' </summary>
     <Fact>
